@@ -1296,7 +1296,7 @@ Public Module modGWToolsSystem
             ' Couldn’t get a short path
             Exit Function
         Else
-            sFile = Left(sShortPath, InStr(sShortPath, Chr$(0)) - 1)
+            sFile = Left(sShortPath, InStr(sShortPath, Chr(0)) - 1)
         End If
         'Open command
         lngReturn = mciSendString("open " & sFile & " type MPEGVideo" & " alias " & sAlias, 0, 0, 0)
