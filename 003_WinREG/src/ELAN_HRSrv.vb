@@ -193,8 +193,8 @@ Public Module ELAN_HRSrv
         End Function
         Function IsFamilyWinREG(code As Integer) As Boolean
             'sollte in HRToolsVB bleiben
-            If code = ETypeCodes.Regler_E Or
-                    code = ETypeCodes.Regler_EA Or
+            If code = ETypeCodes.Regler Or
+                    code = ETypeCodes.Reg_DA Or
                     code = ETypeCodes.Reg_DE Or
                     code = ETypeCodes.Reg_DM Or
                     code = ETypeCodes.Pan_D Then
@@ -243,7 +243,7 @@ Public Module ELAN_HRSrv
             Ext = Ext.ToLower
             Select Case Ext
                 Case "rgl"
-                    Return ETypeCodes.Regler_E 'Regler_EA ?
+                    Return ETypeCodes.Regler 'Regler_EA ?
                 Case "pnl" 'PCDesktop Mapdatei
                     Return ETypeCodes.Pan_D
                 Case "dpl" 'PCDesktop Mapdatei

@@ -383,7 +383,7 @@ Friend Module RegLSupp
                 Case ETypeCodes.U1600 : Return "U1600"
                 Case ETypeCodes.U1601 : Return "U1601"
                 ' "---" does not convert back to Keine through ELANTypeCode; it yields Unknown.
-                Case ETypeCodes.Keine : Return KENN_KEINE
+                Case ETypeCodes.None : Return KENN_KEINE
                 Case ETypeCodes.Unknown : Return "UNKNOWN"
                 Case Else : Return "UNKNOWN"
             End Select

@@ -22,7 +22,7 @@ Module WinREG_Base
         CheckMyDocsWinREG = False
         Dim myDocsWinREG As String
         myDocsWinREG = DirSpecial(modGWToolsSystem.ESpecialDirs.MyDocs) & "WinREG\"
-        If Not TDir.Exist(myDocsWinREG) Then
+        If Not GWString.TGWString.TDir.Exist(myDocsWinREG) Then
             Try
                 IO.Directory.CreateDirectory(myDocsWinREG)
             Catch ex As Exception

@@ -40,7 +40,7 @@ Public Class frmMain
         Dim w As Integer
         Dim TextSize As Size
 
-        Init()
+        modMain.Init()
 
         ' The key is missing only when the default comes back. In that case the user is told and
         ' Config is started before the form is set up.

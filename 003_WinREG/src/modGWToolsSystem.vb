@@ -208,7 +208,7 @@ Public Module modGWToolsSystem
         Select Case SingleFilter
             Case modGWToolsDiv.EFileFilter.All
                 ff += Sprache.GetString("EXTFLT_ALL")
-            Case modGWToolsDiv.EFileFilter.Xl
+            Case modGWToolsDiv.EFileFilter.Excel
                 ff += Sprache.GetString("EXTFLT_XL_ALL_SOLO")
             Case modGWToolsDiv.EFileFilter.Word
                 ff += Sprache.GetString("EXTFLT_WORD_ALL_SOLO")
@@ -216,9 +216,9 @@ Public Module modGWToolsSystem
                 ff += Sprache.GetString("EXTFLT_PDF_SOLO")
             Case modGWToolsDiv.EFileFilter.CSV
                 ff += Sprache.GetString("EXTFLT_CSV_SOLO")
-            Case modGWToolsDiv.EFileFilter.TXT
+            Case modGWToolsDiv.EFileFilter.Text
                 ff += Sprache.GetString("EXTFLT_TXT_SOLO")
-            Case modGWToolsDiv.EFileFilter.GraphJPGPNG
+            Case modGWToolsDiv.EFileFilter.Graph1
                 ff += Sprache.GetString("EXTFLT_Graph_SOLO")
             Case Else
 
