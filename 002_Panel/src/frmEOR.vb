@@ -215,7 +215,7 @@ Public Class frmEOR
         IconBarShow(State)
     End Sub
     '----------------------------------------------------------------------------------
-    Friend Overrides Sub IconBarShow(ByVal state As Boolean?)
+    Friend Overrides Sub IconBarShow(Optional ByVal state As Boolean? = Nothing)
         ' Panels ausrichten
         If state Is Nothing Then state = (panIconBar.Height <= 10)
         If CBool(state) Then

@@ -183,7 +183,7 @@ Public Class frmPanda
         antwort = NewFusString & vbCrLf & antwort
     End Sub
 
-    Friend Overloads Overrides Sub IconBarShow(ByVal state As Boolean?)
+    Friend Overloads Overrides Sub IconBarShow(Optional ByVal state As Boolean? = Nothing)
         ' Nothing toggles the bar. True or False sets it.
         If state Is Nothing Then state = Not ibarMain.Visible
 

@@ -160,7 +160,7 @@ Public Class frmPanelBase
         If False Then MsgBox("Hallo Alter, Basis")
     End Sub
 
-    Friend Overridable Sub IconBarShow(ByVal state As Boolean?)
+    Friend Overridable Sub IconBarShow(Optional ByVal state As Boolean? = Nothing)
 
 
     End Sub

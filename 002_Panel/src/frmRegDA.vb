@@ -203,7 +203,7 @@ Partial Public Class frmRegDA
         txtLed13.Text = TRegLSupp.HRL_GetText(H(13 - Verschiebung))
     End Sub
 
-    Friend Overrides Sub IconBarShow(ByVal state As System.Nullable(Of Boolean))
+    Friend Overrides Sub IconBarShow(Optional ByVal state As System.Nullable(Of Boolean) = Nothing)
         If Not state.HasValue Then
             ' Without an explicit state the bar toggles: any height of 10 pixels or less counts as
             ' collapsed and is expanded.

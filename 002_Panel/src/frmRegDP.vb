@@ -91,7 +91,7 @@ Public Class frmRegDP
 
         End If
     End Sub
-    Friend Overrides Sub IconBarShow(ByVal state As Nullable(Of Boolean))
+    Friend Overrides Sub IconBarShow(Optional ByVal state As Nullable(Of Boolean) = Nothing)
 
         ' With Nothing the bar toggles. A height of 10 or less counts as hidden, so the bar is
         ' then shown.

@@ -11,7 +11,7 @@ Public Class frmRegler
     '######################################################################################################
     '------------------------------ Main Stuff ----------------------------------------------------------
     '######################################################################################################
-    Friend Overrides Function DoDialog(ByRef Station As modMain.TDevice, ByRef ViewParams As modMain.TViewParams) As Boolean
+    Friend Overrides Function DoDialog(ByRef Station As TDevice, ByRef ViewParams As TViewParams) As Boolean
         Dim Dummy As String = ""
         Dim Feld, FeldLED As Integer
         Dim NewView As Boolean = False

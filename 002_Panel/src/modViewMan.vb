@@ -6,6 +6,15 @@ Imports DevExpress.XtraEditors.Controls
 'Deklarationen
 Module modViewMan
 	''' <summary>
+	''' LED image slots, in the order of the device's colour codes.
+	''' </summary>
+	Enum ColorIndex
+		Schwarz = ERegLColor.Off
+		Rot = ERegLColor.Red
+		Grün = ERegLColor.Green
+		Orange = ERegLColor.Orange
+	End Enum
+	''' <summary>
 	''' PictureBox that shows one of four LED images, chosen by using a ColorIndex value directly as
 	''' an index into ImageLED.
 	''' </summary>
