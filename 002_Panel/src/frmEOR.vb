@@ -5,6 +5,11 @@ Imports DevExpress.XtraEditors
 Public Class frmEOR
     Inherits frmPanelBase
     Private LEDs_Std As TViewLED
+    ' Layout values of this form; the icon bar is as high as in the other panels.
+    Friend Class TConfiguration
+        Public IconBarHeight As Integer = 58
+    End Class
+    Friend ReadOnly Configuration As New TConfiguration
     '----------------------------------------------------------------------------------
     Friend Overrides Function DoDialog(ByRef Station As TDevice, ByRef ViewParams As TViewParams) As Boolean
         Dim Ret As Boolean = False
@@ -58,21 +63,21 @@ Public Class frmEOR
         ' because no LED view exists.
         If DevCurr.TypeCode = ETypeCodes.Pan_D Then
             Select Case AntwortArt
-                Case TAntwortType.STD
+                Case ERegL_Dialoge.Dlg_DD
                     MainDisplay.UpdateDisplay(Antwort, Text)
-                Case TAntwortType.DEVCHG
+                Case ERegL_Dialoge.Dlg_Device
                     SuddenDeviceChange()
             End Select
         Else
             Select Case AntwortArt
-                Case TAntwortType.STD
+                Case ERegL_Dialoge.Dlg_DD
                     MainDisplay.UpdateDisplay(Antwort, Text)
                     UpdateLEDs(Text)
-                Case TAntwortType.LED_FU_NAMES
+                Case ERegL_Dialoge.Dlg_LEDFu
                     UpdateLEDFuNames(Antwort)
-                Case TAntwortType.DEVCHG
+                Case ERegL_Dialoge.Dlg_Device
                     SuddenDeviceChange()
-                Case TAntwortType.COM3_Views
+                Case ERegL_Dialoge.Dlg_COM3
                     COM3ViewManager.COM3Update(Antwort)
             End Select
         End If

@@ -36,11 +36,11 @@ Public Class frmGeneric
         ' Answer kinds other than these two are ignored.
         Select Case Me.AntwortArt
 
-            Case ERegL_Dialoge.NormalTin
+            Case ERegL_Dialoge.Dlg_DD
 
                 MainDisplay.UpdateDisplay(Antwort, Msg)
 
-            Case ERegL_Dialoge.DeviceChange
+            Case ERegL_Dialoge.Dlg_Device
 
                 Me.SuddenDeviceChange()
 

@@ -56,12 +56,12 @@ Public Class frmLeer
     Friend Overrides Sub UpdatePanel()
         'Kopie von DoPanel - Teil
         Select Case AntwortArt
-            Case ERegL_Dialoge.COM3_Info
+            Case ERegL_Dialoge.Dlg_COM3
                 'COM3
                 COM3ViewManager.COM3Update(Antwort)
-            Case ERegL_Dialoge.DevChange
+            Case ERegL_Dialoge.Dlg_Device
                 SuddenDeviceChange()
-            Case ERegL_Dialoge.MerkmalAntwort_TM
+            Case ERegL_Dialoge.Dlg_Userdefined
                 ' Any positive numeric answer sets the flag; Val gives 0 for non-numeric text, so
                 ' that reads as False.
                 BaseMerkmalTM = Val(Antwort) > 0

@@ -75,7 +75,7 @@ Public Class frmPQID
         Dim Antwort As String
         Dim iRes As Integer
 
-        If Not ELAN_HRSrv.WinREGSrv.ELANDialog(Kenn & "ver#", Antwort, ELAN_HRSrv.ESrvDlgOptions.NoErrMsg, "", -29) Then
+        If Not ELAN_HRSrv.WinREGSrv.ELANDialog(Kenn & "ver#", Antwort, ELAN_HRSrv.ESrvDlgOptions.NoMsg, "", -29) Then
             Return True
         End If
         iRes = modGWToolsDiv.ToIntNull(modGWToolsDiv.ToDblPoint(Antwort, -1), 0)
@@ -188,7 +188,7 @@ Public Class frmPQID
     Friend Overrides Sub UpdatePanel()
         Dim LEDString As String = ""
         Select Case AntwortArt
-            Case ERegL_Dialoge.Abfrage
+            Case ERegL_Dialoge.Dlg_DD
                 If False Then
                     Antwort = Chr(19) & Chr(17) & vbCrLf & Testantwort
                 End If
@@ -196,10 +196,10 @@ Public Class frmPQID
                 ' LEDString is never filled by UpdateMonitor, so this call stops at the length
                 ' check. The LEDs are set inside UpdateMonitorUI and UpdateMonitorUU.
                 UpdateLEDs(LEDString)
-            Case ERegL_Dialoge.Set, ERegL_Dialoge.Sonder
-            Case ERegL_Dialoge.Change
+            Case ERegL_Dialoge.Dlg_Userdefined, ERegL_Dialoge.Dlg_UserdefFast
+            Case ERegL_Dialoge.Dlg_Device
                 SuddenDeviceChange()
-            Case ERegL_Dialoge.COM3
+            Case ERegL_Dialoge.Dlg_COM3
                 MyBase.COM3ViewManager.COM3Update(Antwort)
         End Select
     End Sub

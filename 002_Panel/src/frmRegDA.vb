@@ -54,7 +54,7 @@ Partial Public Class frmRegDA
             ' Val yields 0 for an empty or non-numeric answer, so the TM feature stays off unless
             ' the device reports a positive value. Later Merkmal_tm answers refresh it in
             ' UpdatePanel.
-            ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & "Merkmal# tm", b, ELAN_HRSrv.ESrvDlgOptions.odNone, "", -29)
+            ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & "Merkmal# tm", b, ELAN_HRSrv.ESrvDlgOptions.NoMsg, "", -29)
             BaseMerkmalTM = Val(b) > 0
         Else
             BaseMerkmalTM = False
@@ -131,23 +131,23 @@ Partial Public Class frmRegDA
         ' Alle Updates in abgeleitetes Form
         Dim LEDString = ""
         Select Case AntwortArt
-            Case ERegL_Dialoge.Pa25HzAck
+            Case ERegL_Dialoge.Dlg_DD
                 MainDisplay.UpdateDisplay(Antwort, LEDString)
                 UpdateLEDs(LEDString)
 
-            Case ERegL_Dialoge.PaStaus
+            Case ERegL_Dialoge.Dlg_LEDFu
                 UpdateLEDFuNames()
 
-            Case ERegL_Dialoge.ReglStatus
+            Case ERegL_Dialoge.Dlg_COM3
                 COM3ViewManager.COM3Update(Antwort)
 
-            Case ERegL_Dialoge.ReglDescr
+            Case ERegL_Dialoge.Dlg_COM3Descr
                 COM3ViewManager.COM3UpdateDescr(Antwort, ELAN_HRSrv.EEAKategorie.Andere)
 
-            Case ERegL_Dialoge.Merkmal_tm
+            Case ERegL_Dialoge.Dlg_Userdefined
                 BaseMerkmalTM = Val(Antwort) > 0
 
-            Case ERegL_Dialoge.SuddenChange
+            Case ERegL_Dialoge.Dlg_Device
                 SuddenDeviceChange()
         End Select
     End Sub

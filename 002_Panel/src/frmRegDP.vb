@@ -47,17 +47,17 @@ Public Class frmRegDP
         Dim LEDstring As String = ""
 
         Select Case AntwortArt
-            Case EAntwortArt.DISPLAY
+            Case ERegL_Dialoge.Dlg_DD
                 MainDisplay.UpdateDisplay(Antwort, LEDstring)
                 UpdateLEDs(LEDstring)
 
-            Case EAntwortArt.FUNCTIONNAMES
+            Case ERegL_Dialoge.Dlg_LEDFu
                 UpdateLEDFuNames(Antwort)
 
-            Case EAntwortArt.RELOAD_DEVICE
+            Case ERegL_Dialoge.Dlg_Device
                 SuddenDeviceChange()
 
-            Case EAntwortArt.COM3VIEW
+            Case ERegL_Dialoge.Dlg_COM3
                 COM3ViewManager.COM3Update(Antwort)
         End Select
 

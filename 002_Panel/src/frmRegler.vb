@@ -24,9 +24,9 @@ Public Class frmRegler
         GWString.LogFile.WriteLine("Panel Regler: Start", False)
         ' Any type other than Regler or Pan_D is shown as REG-DM and starts with the TM feature
         ' on. A Regler may still switch it on after the Merkmal query below.
-        If Station.TypeCode = modMain.ETypeCodes.Regler Then
+        If Station.TypeCode = ETypeCodes.Regler Then
             txtStation.Text = "REG-D"
-        ElseIf Station.TypeCode = modMain.ETypeCodes.Pan_D Then
+        ElseIf Station.TypeCode = ETypeCodes.Pan_D Then
             txtStation.Text = "Pan-D"
         Else
             txtStation.Text = "REG-DM"
@@ -45,15 +45,15 @@ Public Class frmRegler
                 GWString.LogFile.WriteLine("Panel Regler: Start Scan COM3", False)
                 COM3ViewManager.Scan(Me, Station)
                 If COM3ViewManager.COM3ViewCount > 0 Then
-                    SetCmdSpecial(MyCmdSpecial.StatusAll, COM3ViewManager.ReglStatusAll)
-                    SetCmdSpecial(MyCmdSpecial.DescrAll, COM3ViewManager.ReglDescrAll)
+                    SetCmdSpecial(ERegL_Dialoge.Dlg_COM3, COM3ViewManager.ReglStatusAll)
+                    SetCmdSpecial(ERegL_Dialoge.Dlg_COM3Descr, COM3ViewManager.ReglDescrAll)
                 End If
                 GWString.LogFile.WriteLine("Panel Regler: Ende Scan COM3", False)
             End If
         End If
 
         'Regler Parameter Abfragen
-        If Station.TypeCode = modMain.ETypeCodes.Regler Then
+        If Station.TypeCode = ETypeCodes.Regler Then
             Dummy = ""
             ' This is a blocking query made before the timer starts. An empty or non-numeric
             ' answer gives Val 0, which leaves the TM feature off.
@@ -119,7 +119,7 @@ Public Class frmRegler
             Case 16
                 UpdateLEDColors(Antwort)
             Case 15
-                If DevCurr.TypeCode = modMain.ETypeCodes.Regler Then BaseMerkmalTM = Val(Antwort) > 0
+                If DevCurr.TypeCode = ETypeCodes.Regler Then BaseMerkmalTM = Val(Antwort) > 0
             Case 1
                 MainDisplay.cls()
         End Select
@@ -156,7 +156,7 @@ Public Class frmRegler
         ' Shorter answers are ignored and leave the LEDs as they were, because indices up to 11
         ' are read below.
         If LEDString.Length >= 12 Then
-            If DevCurr.TypeCode = modMain.ETypeCodes.Reg_DM Then
+            If DevCurr.TypeCode = ETypeCodes.Reg_DM Then
                 'Problem: 0,1 -> 0,4, 1->1, 2->2 ,3->8
                 'old HG, M1-U, M1, M2-U, M2, M3-U, M3,   BMA, Glüh, Störung
                 'old STB, M1-U, M2-U, M1,  M2,  BMA,    Flamme, Glüh, Störung
@@ -182,7 +182,7 @@ Public Class frmRegler
         ' With fewer than four names the old descriptions stay, since indices 0 to 3 are read
         ' below.
         If LedNames.Count < 4 Then Exit Sub
-        If DevCurr.TypeCode = modMain.ETypeCodes.Reg_DM Then
+        If DevCurr.TypeCode = ETypeCodes.Reg_DM Then
             'Problem: 0,1 -> 0,4, 1->1, 2->2 ,3->8
             'old HG, M1-U, M1, M2-U, M2, M3-U, M3,   BMA, Glüh, Störung
             'old STB, M1-U, M2-U, M1,  M2,  BMA,    Flamme, Glüh, Störung

@@ -191,8 +191,8 @@ Public Class frmTM
         On Error Resume Next
 
         Select Case AntwortArt
-            Case EAntwortArt.PanelView
-                If Not BRIVELOR_HRSrv.WinREGSrv.RegLIsErrorAnswer(Antwort) Then
+            Case ERegL_Dialoge.Dlg_DD
+                If Not ELAN_HRSrv.WinREGSrv.RegLIsErrorAnswer(Antwort) Then
                     Me.txtWarnung.Text = ""
                 Else
                     Me.txtWarnung.Text = GWLanguage.GWResString("Err_TxtFromStation") & GWString.TGWString.Mid(Antwort, Antwort.IndexOf("<<") + 2, Antwort.IndexOf(">>") - 1, -1)
@@ -210,8 +210,8 @@ Public Class frmTM
                     ' one bad line from leaving Err set for the next slot.
                     If Err.Number Then Err.Clear()
                 Next
-            Case EAntwortArt.PanelViewIO
-                If Not BRIVELOR_HRSrv.WinREGSrv.RegLIsErrorAnswer(Antwort) Then
+            Case ERegL_Dialoge.Dlg_LEDFu
+                If Not ELAN_HRSrv.WinREGSrv.RegLIsErrorAnswer(Antwort) Then
                     Me.txtWarnung.Text = ""
                 Else
                     Me.txtWarnung.Text = GWLanguage.GWResString("Err_TxtFromStation") & GWString.TGWString.Mid(Antwort, Antwort.IndexOf("<<") + 2, Antwort.IndexOf(">>") - 1, -1)
@@ -221,24 +221,12 @@ Public Class frmTM
                     Me.Controls.Item("txtVal" & i).Text = Format(Val(GWString.TGWString.TBlock.ExtrLine(Antwort)) * Faktoren2(j), "0.0")
                     If Err.Number Then Err.Clear()
                 Next
-            Case EAntwortArt.FehlerVersion
-
-            Case EAntwortArt.FehlerTemporaer
-
-            Case EAntwortArt.FehlerSpeicherung
-
-            Case EAntwortArt.FehlerDatensatz
-
-            Case EAntwortArt.InfoTemporaer
+            Case ERegL_Dialoge.Dlg_Device
                 '
                 ' Device ist jetzt da
                 '
                 SuddenDeviceChange()
-            Case EAntwortArt.ParamKommen
-
-            Case EAntwortArt.FehlerKommunikation
-
-            Case EAntwortArt.ParamGehen
+            Case ERegL_Dialoge.Dlg_Problem
 
         End Select
 

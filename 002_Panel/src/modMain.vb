@@ -149,7 +149,7 @@ Module modMain
 				LogFile.WriteLine("Fehler beim Ermitteln des Anschlussgeräts", False)
 			End If
 			If DevFound Then
-				DevFound = ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & "syssn#", Station.SN, ELAN_HRSrv.ESrvDlgOptions.EDOPT_RDWR, "", -29)
+				DevFound = ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & "syssn#", Station.SN, ELAN_HRSrv.ESrvDlgOptions.OK_ShowMsg, "", -29)
 				If DevFound Then
 					LogFile.WriteLine("S/N: " & Station.SN, False)
 				Else							'   sonst (Fehler beim Ermitteln der S/N)
@@ -538,9 +538,9 @@ Module modMain
 
 		AIFirst = False
 		Skaliert = True
-		If Not ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & "EspAIFu *", AIFuAntw, ELAN_HRSrv.ESrvDlgOptions.EDOPT_NONE, "", -29) Then
+		If Not ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & "EspAIFu *", AIFuAntw, ELAN_HRSrv.ESrvDlgOptions.NoMsg, "", -29) Then
 		Else
-			If Not ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & "EspAOFu *", AOFuAntw, ELAN_HRSrv.ESrvDlgOptions.EDOPT_NONE, "", -29) Then Exit Sub
+			If Not ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & "EspAOFu *", AOFuAntw, ELAN_HRSrv.ESrvDlgOptions.NoMsg, "", -29) Then Exit Sub
 
 			LineCnt = TGWString.TBlock.LineCount(AIFuAntw) + TGWString.TBlock.LineCount(AOFuAntw)
 			TGWString.ReplaceFirst(AIFuAntw, "EspAIFu ", "", True, False)
@@ -1652,7 +1652,7 @@ L0: 	Return RetValue
 			For je4 As Integer = 0 To 1
 				' EGes# 32 is asked first, then EGes# 31. A failed query ends the loop and leaves
 				' the remaining entries red.
-				If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "EGes# " & 32 - je4, RLAntw, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then
+				If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "EGes# " & 32 - je4, RLAntw, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 					DevLedColors = GWCInt(RLAntw, 0)
 					' A zero answer leaves this half red.
 					If Not DevLedColors = 0 Then
@@ -1699,7 +1699,7 @@ L0: 	Return RetValue
 			Dim RLAntw As String = ""
 
 			Rel2Adr = -1
-			If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devrel2map#", RLAntw, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then
+			If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devrel2map#", RLAntw, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 				' Only an answer in 0..15 counts as a Rel2 card. Anything else, including a failed
 				' query, gives False with -1.
 				If GWMath.InInterval(Val(RLAntw), 0, 15) Then
@@ -1720,7 +1720,7 @@ L0: 	Return RetValue
 			Dim RLAntw As String = ""
 
 			AdrDIP = -1
-			If ELAN_HRSrv.WinREGSrv.ELANDialog(device.Kenn & "DevBiMd#", RLAntw, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then
+			If ELAN_HRSrv.WinREGSrv.ELANDialog(device.Kenn & "DevBiMd#", RLAntw, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 				' Val turns an empty or non-numeric answer into 0, which counts as a DIP card at
 				' address 0.
 				AdrDIP = Val(RLAntw)					'0..15 = 16 Ausgänge Relais, 16..31 = 16 Eingänge wird als Bin-Dekodiert angezeigt
@@ -1740,7 +1740,7 @@ L0: 	Return RetValue
 
 			x = ""
 			LogFile.WriteLine("Holen DevModId", False)
-			If Not ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devmodid *", x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_RDWR, "", -29) Then
+			If Not ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devmodid *", x, ELAN_HRSrv.ESrvDlgOptions.OK_ShowMsg, "", -29) Then
 				Exit Function
 			End If
 			LogFile.WriteLine("Fertig DevModId", False)
@@ -1770,7 +1770,7 @@ L0: 	Return RetValue
 			LogFile.WriteLine("Holen DevBe", False)
 			' If devbe# answers, subtypes default to 0; if not, to -1, which COM3SetDevData treats
 			' as a card without a reported subtype.
-			If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devbe# 1 1", x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then dev = 0 Else dev = -1
+			If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devbe# 1 1", x, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then dev = 0 Else dev = -1
 			For j = 0 To 15
 				SubTypen(j) = dev
 			Next
@@ -1778,7 +1778,7 @@ L0: 	Return RetValue
 			' Alle Subtypen gefunden. und Analog / Digital
 			'devsubtype# *     DL! 0DH 65H 00H 00H 00H 00H 65H 65H 00H 00H 00H 00H 00H 00H 00H 00H
 			LogFile.WriteLine("Holen DevSubType", False)
-			If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devsubtype# *", x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then
+			If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devsubtype# *", x, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 				LogFile.WriteLine("Fertig DevSubType", False)
 				j = 0
 				Do
@@ -1804,7 +1804,7 @@ L0: 	Return RetValue
 				AdrRel2 = -1
 				LogFile.WriteLine("Holen devrel2map", False)
 				Dim Error250 As Boolean
-				Error250 = Not ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devrel2map#", x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29)
+				Error250 = Not ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devrel2map#", x, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29)
 				If Not Error250 Then
 					If GWMath.InInterval(Val(x), 0, 15) Then
 						SubTypen(Val(x)) = REGREL2_SUBTYP
@@ -1816,7 +1816,7 @@ L0: 	Return RetValue
 
 			' Adding 100 marks the DIP card. This must come after the subtype and Rel2 steps
 			' because it adds to the value they set; COM3SetDevData removes the 100 again.
-			If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "DevBiMd#", x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then
+			If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "DevBiMd#", x, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 				If Val(x) > -1 Then
 					SubTypen(Val(x)) = SubTypen(Val(x)) + 100
 					ExDIP = True
@@ -2224,7 +2224,7 @@ L0: 	Return RetValue
 					' z.B. espbimap# 001 50 31
 
 					If UpdateBitmap Then
-						If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & curGeraet.CmdMapMax, x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then
+						If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & curGeraet.CmdMapMax, x, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 							curGeraet.MapMax = ToIntNull(x, 0)
 						Else
 							curGeraet.MapMax = 0
@@ -2236,11 +2236,11 @@ L0: 	Return RetValue
 					' command returns for all channels; e.g. "0;1;0" gives 3. A failed query keeps
 					' the old StdMax.
 					If curGeraet.MapMax = 0 Then
-						If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & curGeraet.CmdState & " *", x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then
+						If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & curGeraet.CmdState & " *", x, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 							curGeraet.StdMax = (x.Split(";")).Count
 						End If
 					Else
-						If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & curGeraet.CmdMaps & " 1.." & curGeraet.MapMax, x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then
+						If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & curGeraet.CmdMaps & " 1.." & curGeraet.MapMax, x, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 							' 071D 1 8 = 30:1
 							'00: Gerät 30:  1..8  = Kanaele der Karte
 							'01: Gerät 31:  9..16
@@ -2284,7 +2284,7 @@ L0: 	Return RetValue
 						If curGeraet.Kat = ELAN_HRSrv.EEAKategorie.LED Then
 							' LED color codes are read for channels 1..MapMax. Without an answer,
 							' every channel gets code 1.
-							If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegLEDCol#  1.." & curGeraet.MapMax, x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then
+							If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegLEDCol#  1.." & curGeraet.MapMax, x, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 								curGeraet.LEDColorCodes = TGWString.TArray.Str2Int(TGWString.TBlock.ToArray(x), 1)
 							Else
 								ReDim curGeraet.LEDColorCodes(curGeraet.MapMax)
@@ -2302,9 +2302,9 @@ L0: 	Return RetValue
 					' An empty answer to RegRelFu 1 adds FR12, and an empty or error answer to
 					' RegRelFu 6 adds FR6. TViewLED.UpdateDescrs turns these into the extra
 					' [Up]/[Down] and [Hand/Auto] labels. Pan_D devices never get them.
-					If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegRelFu 1", x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_NONE, "", -29) Then _
+					If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegRelFu 1", x, ELAN_HRSrv.ESrvDlgOptions.NoMsg, "", -29) Then _
 							If x = "" Then GeraeteKat(2).SpecialsTag = "FR12;"
-					If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegRelFu 6", x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_NONE, "", -29) Then
+					If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegRelFu 6", x, ELAN_HRSrv.ESrvDlgOptions.NoMsg, "", -29) Then
 						If x = "" Or ELAN_HRSrv.WinREGSrv.RegLIsErrorAnswer(x) Then GeraeteKat(2).SpecialsTag = GeraeteKat(2).SpecialsTag & "FR6;"
 					End If
 				End If
@@ -2316,7 +2316,7 @@ L0: 	Return RetValue
 					' The array is grown to at least 7 entries afterwards.
 					ReDim GeraeteKat(3).AnaUnits(GeraeteKat(3).MapMax - 1)
 
-					If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "Ana% %e *", x, ELAN_HRSrv.ESrvDlgOptions.EDOPT_NONE, "", -29) Then
+					If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "Ana% %e *", x, ELAN_HRSrv.ESrvDlgOptions.NoMsg, "", -29) Then
 						GeraeteKat(3).AnaUnits = GWString.TGWString.TBlock.ToArray(x)
 					End If
 					If GeraeteKat(3).AnaUnits.Count < 6 Then ReDim Preserve GeraeteKat(3).AnaUnits(6)
@@ -2485,7 +2485,9 @@ L0: 	Return RetValue
 
 			ReDim Preserve COM3Views(k)
 			With Kat
-				COM3Views(k) = New TViewLED(ZielForm, LEDCount, Kanaele, EAntwortCodierung.DelimSemikolon, RegLColList, Titel, .Kuerzel, ZielForm.Width, DESCR_WID_STD, 0, frmPanelBase.TVIEW_MODI.View16er, True, 32, Nothing)
+				Dim LEDFarben()() As System.Drawing.Color = Nothing
+				TViewLED.xxxArschVorNew2(LEDFarben, LEDCount, RegLColList, Kanaele)
+				COM3Views(k) = New TViewLED(ZielForm, Nothing, LEDCount, Kanaele, EAntwortCodierung.DelimSemikolon, LEDFarben, Titel, .Kuerzel, ZielForm.Width, DESCR_WID_STD, 0, frmPanelBase.TVIEW_MODI.View16er, True, 32, Nothing)
 				' Views are placed left to right in creation order. Each starts at the current
 				' form width, which then grows by the view width plus RAHMENABSTAND; e.g. form 300
 				' and view 200 put the next view at 515.
@@ -2745,7 +2747,7 @@ L0: 	Return RetValue
 					maptext = "AnaFu# *"
 				End If
 
-				If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & s, Antw, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then
+				If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & s, Antw, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 					j = 1
 					' At most 64 map lines are read per category. Each entry is later split into
 					' an address before "." and a channel counted from 1 after it.
@@ -2762,7 +2764,7 @@ L0: 	Return RetValue
 				Next
 
 				If Artd Then
-					If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & maptext, Antw, ELAN_HRSrv.ESrvDlgOptions.EDOPT_WR, "", -29) Then
+					If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & maptext, Antw, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 						If maptext.IndexOf("REL") > 0 Then
 							Antw = RelFuListComplete(Antw, Device)
 						End If
@@ -3063,6 +3065,8 @@ L0: 	Return RetValue
 		Dlg_COM3Descr
 		Dlg_Userdefined
 		Dlg_UserdefFast
+		Dlg_BasWert
+		Dlg_BasAnzeige
 	End Enum
 
 

@@ -212,9 +212,9 @@ Module modViewMan
 
         Public Sub New(ByVal ZielForm As System.Windows.Forms.Form, ByRef ZielPanel As Object, ByVal ItemCount As Integer, ByVal Channels() As Integer, ByVal Titel As String, ByVal BaseText As String, ByVal DescrWidth As Integer, ByVal x_Karte As Integer, ByVal DevIndex As Integer, ByVal Darstellung As frmPanelBase.TVIEW_MODI, ByVal HeightFixed16 As Boolean, Optional ByVal y As Integer = 32, Optional ByVal LEDBilder() As Image = Nothing)
 
-            If Darstellung = frmPanelBase.TVIEW_MODI.ViewVerticalWide Then
+            If Darstellung = frmPanelBase.TVIEW_MODI.ViewWideY Then
                 DeltaY = 30
-            ElseIf Darstellung = frmPanelBase.TVIEW_MODI.ViewExtraWide Then
+            ElseIf Darstellung = frmPanelBase.TVIEW_MODI.ViewWideY Then
                 DeltaY = 30
             End If
 

@@ -85,7 +85,7 @@ Module GWLanguage
         Return ""
     End Function
 
-    Public Function GWResSprintf(ByVal name As String, Optional ByVal Params() As String = Nothing) As String
+    Public Function GWResSprintf(ByVal name As String, ByVal ParamArray Params() As String) As String
         Dim t As String
 
         t = GWResString(name)

@@ -2,6 +2,7 @@ Public Enum EFamilies
     WinREG
     WinEOR
     PQ
+    NotExisting
 End Enum
 Public Enum EPanelViews
     StdNoIO
@@ -52,6 +53,15 @@ Public Enum ETypeCodes
     Reg_DE ' small eor for Netfit (all inputs togehter)
     U1600
     U1601
+    Pan_E
+    Pan_DA
+    Pan_F
+    Pan_FI
+    Reg_LEDoIO
+    Reg_DAA
+    EOL_D
+    LS100
+    Pilz_Q
 End Enum
 
 ''' <summary>

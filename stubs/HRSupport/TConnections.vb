@@ -18,3 +18,13 @@ End Class
 Public Class TConnection
     Public name As String = ""
 End Class
+
+' Stand-in for the connection choice dialog of HRSupport. It offers the standard connection when one
+' is configured; as none is here, ShowConnections returns "" like a cancelled choice.
+Public Class TConnectionDialog
+    Public Function ShowConnections() As String
+        Dim Conns As New TConnections
+        If Conns.OpenIt() Then Return Conns.ItemStd.name
+        Return ""
+    End Function
+End Class
