@@ -96,7 +96,7 @@ Public Class frmPQID
         ' --- Messwerte U ---
         buf = ""
         For i = 0 To Messwerte1.ItemCount - 1
-            buf += Format(Val(BlkExtrLine(Antwort)), "### ### ##0") & vbCrLf
+            buf += Format(Val(TGWString.TBlock.ExtrLine(Antwort)), "### ### ##0") & vbCrLf
         Next i
 
         Messwerte1.UpdateView(buf)
@@ -108,10 +108,10 @@ Public Class frmPQID
             ' becomes 12.345, which the whole-number format shows as 12.
             If i >= 3 And i <= 5 Then 'P, S, Q
 
-                buf += Format(Val(BlkExtrLine(Antwort)) / 1000, FormatVal(i)) & vbCrLf
+                buf += Format(Val(TGWString.TBlock.ExtrLine(Antwort)) / 1000, FormatVal(i)) & vbCrLf
             Else
 
-                buf += Format(Val(BlkExtrLine(Antwort)), FormatVal(i)) & vbCrLf
+                buf += Format(Val(TGWString.TBlock.ExtrLine(Antwort)), FormatVal(i)) & vbCrLf
 
             End If
 
@@ -123,7 +123,7 @@ Public Class frmPQID
         ' All leftover lines are trimmed and joined into a single string, one status character per
         ' LED position.
         Do Until Antwort = ""
-            Buffer = Buffer & Trim(BlkExtrLine(Antwort))
+            Buffer = Buffer & Trim(TGWString.TBlock.ExtrLine(Antwort))
         Loop
 
         UpdateLEDs(Buffer)
@@ -141,17 +141,17 @@ Public Class frmPQID
 
             ' LEDString stays empty inside UpdateMonitor, so this second call stops at the length
             ' check in UpdateLEDs.
-            Case EAntwortArt.Monitor
+            Case ERegL_Dialoge.Dlg_DD
                 UpdateMonitor(Antwort, LEDString)
 
                 UpdateLEDs(LEDString)
 
-            Case EAntwortArt.PWInfo
+            Case ERegL_Dialoge.Dlg_Userdefined, ERegL_Dialoge.Dlg_UserdefFast
 
-            Case EAntwortArt.SuddenChange
+            Case ERegL_Dialoge.Dlg_Device
                 SuddenDeviceChange()
 
-            Case EAntwortArt.COMMon
+            Case ERegL_Dialoge.Dlg_COM3
 
                 COM3ViewManager.COM3Update(Antwort)
 
@@ -211,7 +211,7 @@ Public Class frmPQID
     End Sub
 
 
-    Friend Overrides Sub IconBarShow(ByVal state As Boolean?)
+    Friend Overrides Sub IconBarShow(Optional ByVal state As Boolean? = Nothing)
 
         ' Passing Nothing toggles the bar's visibility, while True or False forces that state.
         If Not state.HasValue Then state = Not ibarMain.Visible
@@ -234,7 +234,7 @@ Public Class frmPQID
 
         Dim NoIdx() As Integer = {}
 
-        LEDs_Std_1 = New TViewLED(Me, panStdLED, LED_COUNT, NoIdx, EAntwortCodierung.GWSterne, {{Color.Green}, {Color.Red}, {Color.Red, Color.Green, Color.Orange}, {Color.Red, Color.Green, Color.Orange}, {Color.Red, Color.Green, Color.Orange}, {Color.Red, Color.Green, Color.Orange}, {Color.Red, Color.Green, Color.Orange}, {Color.Red, Color.Green, Color.Orange}}, "", "", 5, 55, 0, TVIEW_MODI.ViewWideY, False, 32, Nothing)
+        LEDs_Std_1 = New TViewLED(Me, panStdLED, LED_COUNT, NoIdx, EAntwortCodierung.GWSterne, New Color()() {New Color() {Color.Green}, New Color() {Color.Red}, New Color() {Color.Red, Color.Green, Color.Orange}, New Color() {Color.Red, Color.Green, Color.Orange}, New Color() {Color.Red, Color.Green, Color.Orange}, New Color() {Color.Red, Color.Green, Color.Orange}, New Color() {Color.Red, Color.Green, Color.Orange}, New Color() {Color.Red, Color.Green, Color.Orange}}, "", "", 5, 55, 0, TVIEW_MODI.ViewWideY, False, 32, Nothing)
         LEDs_Std_1.UpdateDescrs(LEDNames_Fix1)
 
         ' Each view's X position is calculated from the widths of the views to its left, so all

@@ -160,7 +160,7 @@ Module modMain
         ' RegReadView replace the view and add-on, leaving x, y and scale as parsed.
         CmdArgs = Environment.GetCommandLineArgs()
         If ParseCmdLine(CmdArgs, Station, ViewParams) Then
-            GWString.LogFile.WriteLine("Cmdline: " & GWString.TGWString.BlkFromArray(CmdArgs), False)
+            GWString.LogFile.WriteLine("Cmdline: " & GWString.TGWString.TBlock.FromArray(CmdArgs), False)
         Else
             RegReadView(ViewParams)
         End If
@@ -211,7 +211,7 @@ Module modMain
             If Erfolg Then
                 ' The serial number read here is the registry key that RegistryPanelRead and
                 ' RegistryPanelWrite use for this station's settings.
-                Erfolg = ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & "syssn#", Station.SN, ELAN_HRSrv.ESrvDlgOptions.Extended, "", -29)
+                Erfolg = ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & "syssn#", Station.SN, ELAN_HRSrv.ESrvDlgOptions.OK_ShowMsg, "", -29)
                 If Erfolg Then
                     GWString.LogFile.WriteLine("S/N: " & Station.SN, False)
                 Else
@@ -261,7 +261,7 @@ Module modMain
             ' add-on before a form is chosen.
             If ViewParams.PanelView = EPanelViews.TM Then
                 Select Case Station.TypeCode
-                    Case ETypeCodes.REG_D, ETypeCodes.REG_DA, ETypeCodes.REG_DM, ETypeCodes.REG_DPA
+                    Case ETypeCodes.Regler, ETypeCodes.REG_DA, ETypeCodes.REG_DM, ETypeCodes.REG_DPA
                     Case Else
                         ViewParams.PanelView = EPanelViews.StdNoIO
                         ViewParams.PanelViewAddon = EPanelAddons.KeinCOM3
@@ -279,15 +279,15 @@ Module modMain
                 My.Forms.frmEOR.DoDialog(Station, ViewParams)
             Else
                 Select Case Station.TypeCode
-                    Case ETypeCodes.REG_D, ETypeCodes.REG_DM
+                    Case ETypeCodes.Regler, ETypeCodes.REG_DM
                         My.Forms.frmRegler.DoDialog(Station, ViewParams)
-                    Case ETypeCodes.REG_DA, ETypeCodes.REG_DAX, ETypeCodes.REG_DPA
+                    Case ETypeCodes.REG_DA, ETypeCodes.Reg_DAA, ETypeCodes.REG_DPA
                         My.Forms.frmRegDA.DoDialog(Station, ViewParams)
-                    Case ETypeCodes.PANDA
+                    Case ETypeCodes.Pan_DA
                         My.Forms.frmPanda.DoDialog(Station, ViewParams)
                     Case ETypeCodes.REG_DP
                         My.Forms.frmRegDP.DoDialog(Station, ViewParams)
-                    Case ETypeCodes.PQID, ETypeCodes.PQIDA
+                    Case ETypeCodes.PQI_D, ETypeCodes.PQI_DA
                         My.Forms.frmPQID.DoDialog(Station, ViewParams)
                     Case ETypeCodes.EOR_D
                         My.Forms.frmEOR.DoDialog(Station, ViewParams)
@@ -346,6 +346,13 @@ Module modMain
         ElseIf Start = 2 Then
             vp.PanelView = EPanelViews.WithIO
         End If
+    End Sub
+
+    Public Sub SplashClose()
+        Try
+            My.Forms.frmSplash.Close()
+        Catch ex As Exception
+        End Try
     End Sub
 
     ''' <summary>
@@ -517,10 +524,10 @@ Module modMain
         Dim Kanal As Integer = 3
         Dim Index As Integer = 0
 
-        Zeile = GWString.TGWString.BlkExtrLine(antwort)
+        Zeile = GWString.TGWString.TBlock.ExtrLine(antwort)
         Do While antwort <> ""
             If Kanal = Liste(Index) Then Index += 1
-            Zeile = GWString.TGWString.BlkExtrLine(antwort)
+            Zeile = GWString.TGWString.TBlock.ExtrLine(antwort)
             Kanal += 1
         Loop
     End Sub
@@ -894,7 +901,7 @@ Module modMain
         ''' the display itself is not decoded and the result is an empty string.
         ''' </summary>
         Friend Function DecodeDD(ByVal DDString As String, ByRef LEDString As String) As Object
-            LEDString = GWString.TGWString.DelQuoteBraces(GWString.TGWString.GetDel1stLine(DDString))
+            LEDString = GWString.TGWString.TMod.DelBraces(GWString.TGWString.GetDel1stLine(DDString), """", False)
             Return ""
         End Function
 
@@ -1491,7 +1498,7 @@ L0:
                 BitmapCls(bmp)
 
                 For y = 0 To 15
-                    Zeilen(y) = GWString.TGWString.DelQuoteBraces(Zeilen(y))
+                    Zeilen(y) = GWString.TGWString.TMod.DelBraces(Zeilen(y), """", False)
                     If EncodeAnsi Then
                         Bytes = System.Text.Encoding.GetEncoding(1252).GetBytes(Zeilen(y))
                     Else
@@ -1507,7 +1514,7 @@ L0:
                     Next
                 Next
 
-                LEDs = GWString.TGWString.DelQuoteBraces(Zeilen(16))
+                LEDs = GWString.TGWString.TMod.DelBraces(Zeilen(16), """", False)
             End If
         End Sub
 
@@ -1785,9 +1792,9 @@ L0:
 
                 Select Case CodierungStatus
                     Case modMain.EAntwortCodierung.CrLf
-                        Wert = GWString.TGWString.BlkExtrLine(Antwort)
+                        Wert = GWString.TGWString.TBlock.ExtrLine(Antwort)
                     Case Else
-                        Wert = GWString.TGWString.TokenGetAtNr(Antwort, ";", channel)
+                        Wert = GWString.TGWString.TToken.GetAtNr(Antwort, ";", channel)
                 End Select
 
                 Values(channel) = ToDblNull(Wert, -1, True)
@@ -1809,9 +1816,9 @@ L0:
 
                 Select Case CodierungDescr
                     Case modMain.EAntwortCodierung.CrLf
-                        UpdateDescrs(GWString.TGWString.BlkExtrLine(REGLAntwort), channel)
+                        UpdateDescrs(GWString.TGWString.TBlock.ExtrLine(REGLAntwort), channel)
                     Case Else
-                        UpdateDescrs(GWString.TGWString.TokenGetAtNr(REGLAntwort, ";", channel), channel)
+                        UpdateDescrs(GWString.TGWString.TToken.GetAtNr(REGLAntwort, ";", channel), channel)
                 End Select
 
             Next
@@ -1983,7 +1990,7 @@ L0:
 
             For stream = 0 To 1
 
-                If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "EGes# " & (32 - stream), Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+                If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "EGes# " & (32 - stream), Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
 
                     LEDColor = GWCInt(Antwort, 0)
 
@@ -2040,7 +2047,7 @@ L0:
 
             Rel2Adr = -1
 
-            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devrel2map#", Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devrel2map#", Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
                 If GWMath.InInterval(Val(Antwort), 0, 15) = True Then
                     Rel2Adr = CInt(Val(Antwort))
 
@@ -2063,7 +2070,7 @@ L0:
 
             AdrDIP = -1
 
-            If ELAN_HRSrv.WinREGSrv.ELANDialog(device.Kenn & "DevBiMd#", Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+            If ELAN_HRSrv.WinREGSrv.ELANDialog(device.Kenn & "DevBiMd#", Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
                 AdrDIP = CInt(Val(Antwort))
 
                 Return (AdrDIP > -1)
@@ -2098,7 +2105,7 @@ L0:
             GWString.LogFile.WriteLine("Holen DevModId", False)
             ' Devices holen mit welchem Typ:
             DevsExist = False
-            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devmodid *", Antwort, ELAN_HRSrv.ESrvDlgOptions.Extended, "", -29) = False Then
+            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devmodid *", Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_ShowMsg, "", -29) = False Then
                 Exit Function
             Else
                 GWString.LogFile.WriteLine("Fertig DevModId", False)
@@ -2108,7 +2115,7 @@ L0:
                         MsgBox("Mehr als 16 Kanäle bei DevModID gefunden.")
                         Exit Do
                     Else
-                        fu = GWString.TGWString.BlkExtrLine(Antwort)
+                        fu = GWString.TGWString.TBlock.ExtrLine(Antwort)
                         ' Keeps the trimmed text after "=", so a line "3=11" gives "11".
                         DevModIDs(Channel) = Trim(GWString.TGWString.CopyFromDelim(fu, "="))
                         If Val(DevModIDs(Channel)) = 10 Then AdrRel2 = Channel
@@ -2132,7 +2139,7 @@ L0:
 
             ' This request only sets the default subtype: 0 when the device answers it, -1 when
             ' not; COM3SetDevData treats -1 as unknown.
-            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devbe# 1 1", Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devbe# 1 1", Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
                 AdrOffset = 0
             Else
                 AdrOffset = -1
@@ -2146,7 +2153,7 @@ L0:
             GWString.LogFile.WriteLine("Holen DevSubType", False)
 
             ' SubTypes holen:
-            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devsubtype# *", Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devsubtype# *", Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
 
                 ' One subtype per line, in slot order; a non-numeric line gives 0 through Val.
                 GWString.LogFile.WriteLine("Fertig DevSubType", False)
@@ -2156,7 +2163,7 @@ L0:
                         MsgBox("Mehr als 16 Kanäle bei DevSubType gefunden.")
                         Exit Do
                     Else
-                        SubTypes(Channel) = CInt(Val(GWString.TGWString.BlkExtrLine(Antwort)))
+                        SubTypes(Channel) = CInt(Val(GWString.TGWString.TBlock.ExtrLine(Antwort)))
                         Channel += 1
                     End If
                 Loop Until Antwort = ""
@@ -2172,7 +2179,7 @@ L0:
                 AdrRel2 = -1
 
                 GWString.LogFile.WriteLine("Holen devrel2map", False)
-                HasDevSubtype = Not ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devrel2map#", Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29)
+                HasDevSubtype = Not ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "devrel2map#", Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29)
                 If Not HasDevSubtype Then
                     If GWMath.InInterval(Val(Antwort), 0, 15) = True Then
                         SubTypes(CInt(Val(Antwort))) = REGREL2_SUBTYP
@@ -2183,7 +2190,7 @@ L0:
             End If
 
             ' EInsbauorte des Baugruppen-Codierers zum Subtype addieren:
-            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "DevBiMd#", Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "DevBiMd#", Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
                 ' Adding 100 marks the DIP slot; COM3SetDevData recognises 100 to 199 and
                 ' subtracts it again, so subtype 16 at the DIP slot arrives as 116. An empty
                 ' answer reads as 0 and marks slot 0.
@@ -2201,7 +2208,7 @@ L0:
             ' and each device's Adresse keeps its slot number.
             DevIndex = -1
             For Channel = 0 To 15
-                fu = GWString.TGWString.TokenGetAtNr(DevModIDs(Channel), " ", 0)
+                fu = GWString.TGWString.TToken.GetAtNr(DevModIDs(Channel), " ", 0)
                 If Not Val(fu) = 0 Then
                     DevIndex += 1
                     ReDim Preserve COM3Devs(DevIndex)
@@ -2629,9 +2636,9 @@ L0:
                 Case ELAN_HRSrv.EEAKategorie.Ausgang
 
                     Select Case dev.TypeCode
-                        Case ETypeCodes.REG_D : Return 9
+                        Case ETypeCodes.Regler : Return 9
                         Case ETypeCodes.REG_DA : Return 11
-                        Case ETypeCodes.PANDA : Return 18
+                        Case ETypeCodes.Pan_DA : Return 18
 
                         Case ETypeCodes.REG_DM : Return 12
                         Case ETypeCodes.REG_DPA : Return 11
@@ -2643,9 +2650,9 @@ L0:
                 Case ELAN_HRSrv.EEAKategorie.LED
 
                     Select Case dev.TypeCode
-                        Case ETypeCodes.REG_D : Return 12
+                        Case ETypeCodes.Regler : Return 12
                         Case ETypeCodes.REG_DA : Return 12
-                        Case ETypeCodes.PANDA : Return 1
+                        Case ETypeCodes.Pan_DA : Return 1
                         Case ETypeCodes.REG_DM : Return 12
                         Case ETypeCodes.REG_DPA : Return 12
                     End Select
@@ -2699,7 +2706,7 @@ L0:
 
                         If MapExist = True Then
 
-                            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & .CmdMapMax, Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+                            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & .CmdMapMax, Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
                                 .MapMax = ToIntNull(Antwort, 0)
                             Else
                                 .MapMax = 0
@@ -2715,13 +2722,13 @@ L0:
                         ' was.
                         If .MapMax = 0 Then
 
-                            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & .CmdState & " *", Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+                            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & .CmdState & " *", Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
                                 ' Kanäle SX12 FU6 fehlt !
                                 .StdMax = Antwort.Split(CChar(";")).Count
                             End If
                         Else
 
-                            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & .CmdMaps & " 1.." & .MapMax, Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+                            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & .CmdMaps & " 1.." & .MapMax, Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
                                 .MapAntwort = Antwort
 
                                 Kanal = 0
@@ -2732,7 +2739,7 @@ L0:
                                 ' is keyed to it in MapList.
                                 Do Until Antwort = ""
                                     Kanal += 1
-                                    Zeile = GWString.TGWString.BlkExtrLine(Antwort).Trim
+                                    Zeile = GWString.TGWString.TBlock.ExtrLine(Antwort).Trim
                                     If Val(Zeile) = 0 Then Continue Do
 
                                     If RegLSupp.TRegLSupp.MapSplit(Zeile, geraet, Kanal0Based) = True Then
@@ -2769,8 +2776,8 @@ L0:
 
                                 ' Color codes for channels 1 to MapMax; if the request fails every
                                 ' channel gets code 1, which ColorNdxByRegL shows as red on.
-                                If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegLEDCol#  1.." & .MapMax, Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
-                                    .LEDColorCodes = GWString.TGWString.ArrayStr2Int(GWString.TGWString.Blk2Array(Antwort, False), 1)
+                                If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegLEDCol#  1.." & .MapMax, Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
+                                    .LEDColorCodes = GWString.TGWString.TArray.Str2Int(GWString.TGWString.TBlock.ToArray(Antwort), 1)
                                 Else
                                     ReDim .LEDColorCodes(.MapMax)
                                     For Kanal = 0 To UBound(.LEDColorCodes)
@@ -2787,13 +2794,13 @@ L0:
             ' function 6 appends "FR6;"; TViewLED.UpdateDescrs adds the matching placeholder
             ' descriptions.
             If GeraeteKat(2).Active = True Then
-                If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegRelFu 1", Antwort, ELAN_HRSrv.ESrvDlgOptions.None, "", -29) = True Then
+                If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegRelFu 1", Antwort, ELAN_HRSrv.ESrvDlgOptions.NoMsg, "", -29) = True Then
                     If Antwort = "" Then
                         GeraeteKat(2).SpecialsTag = "FR12;"
                     End If
                 End If
 
-                If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegRelFu 6", Antwort, ELAN_HRSrv.ESrvDlgOptions.None, "", -29) = True Then
+                If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "RegRelFu 6", Antwort, ELAN_HRSrv.ESrvDlgOptions.NoMsg, "", -29) = True Then
                     ' Kanäle FU6 (SX12) fehlt !
                     If Antwort = "" Or ELAN_HRSrv.WinREGSrv.RegLIsErrorAnswer(Antwort) = True Then
                         GeraeteKat(2).SpecialsTag += "FR6;"
@@ -2806,10 +2813,10 @@ L0:
             ' TViewAna.UpdateUnits.
             If GeraeteKat(3).Active = True Then
                 With GeraeteKat(3)
-                    If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "AnaUnit# *", Antwort, ELAN_HRSrv.ESrvDlgOptions.None, "", -29) = True Then
+                    If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "AnaUnit# *", Antwort, ELAN_HRSrv.ESrvDlgOptions.NoMsg, "", -29) = True Then
 
                         ReDim .AnaUnits(.MapMax - 1)
-                        .AnaUnits = GWString.TGWString.Blk2Array(Antwort, False)
+                        .AnaUnits = GWString.TGWString.TBlock.ToArray(Antwort)
 
                     End If
                 End With
@@ -2865,6 +2872,10 @@ L0:
         ''' True picks the map-based views in Scan, False the module-based ones.
         ''' </summary>
         Friend ZeigeNurMaps As Boolean = True
+
+        ' The panel forms pass the device's type code; this manager reads the same categories for every type.
+        Public Sub New(ByVal DevTypeCode As ETypeCodes)
+        End Sub
 
         ''' <summary>
         ''' Number of views; 0 when none were built.
@@ -3035,7 +3046,9 @@ L0:
             With Kat
                 ' The view starts 10 pixels left of the current form width and the form then
                 ' widens by the view's width, so views line up left to right in creation order.
-                COM3Views(Index) = New TViewLED(ZielForm, LEDCount, Kanaele, modMain.EAntwortCodierung.DelimSemikolon, RegLColList, Titel,
+                Dim LEDFarben()() As System.Drawing.Color = Nothing
+                TViewLED.xxxArschVorNew2(LEDFarben, LEDCount, RegLColList, Kanaele)
+                COM3Views(Index) = New TViewLED(ZielForm, Nothing, LEDCount, Kanaele, modMain.EAntwortCodierung.DelimSemikolon, LEDFarben, Titel,
                                        .Kuerzel, ZielForm.Width - 10, DESCR_WID_STD, 0, frmPanelBase.TVIEW_MODI.View16er, True, 32, Nothing)
 
                 ZielForm.Width += COM3Views(Index).Width
@@ -3382,11 +3395,11 @@ L0:
 
                 End Select
 
-                If ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & cMapCmd, AntwortGes, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+                If ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & cMapCmd, AntwortGes, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
 
                     device = 1
                     Do While AntwortGes <> "" And device <= 64
-                        Maps(device) = RegLSupp.TRegLSupp.MapFormat(Trim(GWString.TGWString.BlkExtrLine(AntwortGes)))
+                        Maps(device) = RegLSupp.TRegLSupp.MapFormat(Trim(GWString.TGWString.TBlock.ExtrLine(AntwortGes)))
                         device += 1
                     Loop
 
@@ -3403,7 +3416,7 @@ L0:
                 ' Wenn mindestens 1 MapKanal mit KartenAdresse geschaltet, dann alle FUs holen:
                 If MindEinMapKanalGeschaltet = True Then
 
-                    If ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & cFUCmd, AntwortGes, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+                    If ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & cFUCmd, AntwortGes, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
                         ' Of the three name commands only the relay one contains "REL" past its
                         ' first character, so only relay lists go through RelFuListComplete.
                         If cFUCmd.IndexOf("REL") > 0 Then
@@ -3499,7 +3512,7 @@ L0:
                 dEBUG = False
                 If dEBUG = True Then MsgBox("Zu lang !" & vbCrLf & RegL)
                 Do While RegL.Length > MaxLen
-                    RegL = GWString.TGWString.Mid(RegL, 0, CInt(GWString.TGWString.PosRight(RegL, ";", -1)), -1)
+                    RegL = GWString.TGWString.Mid(RegL, 0, CInt(GWString.TGWString.SearchFromRight(RegL, ";", -1)), -1)
                 Loop
                 dEBUG = False
                 If dEBUG = True Then MsgBox("nach Cut:" & vbCrLf & RegL)
@@ -3519,7 +3532,7 @@ L0:
             If COM3ViewCount() < 1 Then Return False
 
             For Each View In COM3Views
-                New_Antwort = GWString.TGWString.BlkExtrLine(Antwort)
+                New_Antwort = GWString.TGWString.TBlock.ExtrLine(Antwort)
 
                 ' Wenn in der TOKEN-Liste "0"en an "nicht fertig angelegte" MAP-Stellen geliefert
                 ' werden, diese wegfiltern:
@@ -3544,7 +3557,7 @@ L0:
 
             ' Antwort auf REGLFUxx-Dialo durch Filterung der π's in Blöcke schneiden:
             For Each View In COM3Views
-                New_Antwort = GWString.TGWString.BlkExtrLine(Antwort)
+                New_Antwort = GWString.TGWString.TBlock.ExtrLine(Antwort)
                 View.UpdateDescrs(New_Antwort)
             Next
 
@@ -3579,7 +3592,7 @@ L0:
 
             DescrCmd = DescrCmd & " " & kanal
 
-            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & DescrCmd, Antw, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) Then
+            If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & DescrCmd, Antw, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
                 RetVal = Antw
             End If
 
@@ -3626,7 +3639,7 @@ L0:
 
             ' Nur mit ModID-Abfrage feststellen ob Baugruppen vorhnden, da ansonst
             ' regel## negativ beantwortet würde ohne gesteckte module:
-            If ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & CmdMapMax, Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+            If ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & CmdMapMax, Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
                 ChannelCount = CInt(Val(Antwort))
                 MappedChannels = (ChannelCount <> 0)
             Else
@@ -3635,7 +3648,7 @@ L0:
 
             If ChannelCount = 0 Then
                 ' Falls nichts gemappt, trotzdem normale Kanalanzahl holen:
-                If ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & CmdState, Antwort, ELAN_HRSrv.ESrvDlgOptions.Standard, "", -29) = True Then
+                If ELAN_HRSrv.WinREGSrv.ELANDialog(Station.Kenn & CmdState, Antwort, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) = True Then
                     ChannelCount = Antwort.Split(CChar(";")).Count
                 Else
                     Return -1
@@ -3809,7 +3822,7 @@ L0:
             Dim channel As Integer
 
             For channel = 0 To ItemCount - 1
-                LEDs(channel).StateOn = Not (0 = ToIntNull(GWString.TGWString.TokenGetAtNr(DelimList, delim, channel), 0))
+                LEDs(channel).StateOn = Not (0 = ToIntNull(GWString.TGWString.TToken.GetAtNr(DelimList, delim, channel), 0))
             Next
 
         End Sub
@@ -3859,9 +3872,9 @@ L0:
             ' line.
             For channel = 0 To ItemCount - 1
                 If CodierungDescr = modMain.EAntwortCodierung.DelimSemikolon Then
-                    UpdateDescrs(RegLSupp.TRegLSupp.HRL_GetText(GWString.TGWString.TokenGetAtNr(REGLAntwort, ";", channel)), channel)
+                    UpdateDescrs(RegLSupp.TRegLSupp.HRL_GetText(GWString.TGWString.TToken.GetAtNr(REGLAntwort, ";", channel)), channel)
                 Else
-                    UpdateDescrs(RegLSupp.TRegLSupp.HRL_GetText(GWString.TGWString.BlkExtrLine(REGLAntwort)), channel)
+                    UpdateDescrs(RegLSupp.TRegLSupp.HRL_GetText(GWString.TGWString.TBlock.ExtrLine(REGLAntwort)), channel)
                 End If
             Next
 
@@ -3946,6 +3959,8 @@ L0:
         Dlg_COM3Descr
         Dlg_Userdefined
         Dlg_UserdefFast
+        Dlg_BasWert
+        Dlg_BasAnzeige
     End Enum
 
 End Module
