@@ -21,4 +21,12 @@ Public Class WinREGTests
         Check(RegLSupp.TRegLSupp.ELANTypeCode("ECS-U1615") = ETypeCodes.U1600, "ECS family")
     End Sub
 
+    ' The device server is made by its ProgId; a command that no device answers ends in a send error.
+    Public Shared Sub TestDialogWithoutDeviceEndsInSendError()
+        Dim Srv As New ELAN_HRSrv.TWinREGServer
+        Check(Srv.CreateServer(), "server made")
+        Check(Srv.ELANOpen("COM1"), "channel open")
+        Check(Srv.ELANDialog_ErrNum("aa:dirn_", "") = ELANBase.errSend, "no answer")
+    End Sub
+
 End Class

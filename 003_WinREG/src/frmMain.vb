@@ -133,7 +133,7 @@ Public Class frmMain
             If Not TGWFileSupp.Exists(TGWString.TDir.ExtractPath(Application.ExecutablePath) & AppTable(i)) Then
                 panMain.Controls("butLaunch" & Format(i, "00")).Enabled = False
                 panMain.Controls("butLaunch" & Format(i, "00")).BackColor = Color.Gray
-                mtStart.DropDownItems("mnulaunch" & Format(i, "00")).Enabled = False
+                mtStart.DropDownItems("mnuLaunch" & Format(i, "00")).Enabled = False
             End If
         Next
     End Sub

@@ -91,6 +91,7 @@ Namespace DevExpress.XtraEditors
 
     Public Class PanelControl
         Inherits Panel
+        Implements ISupportInitialize
         Public ReadOnly Appearance As Utils.AppearanceObject
         Public ReadOnly LookAndFeel As New LookAndFeel.UserLookAndFeel
 
@@ -106,6 +107,12 @@ Namespace DevExpress.XtraEditors
                 MyBase.BorderStyle = If(value = Global.DevExpress.XtraEditors.Controls.BorderStyles.NoBorder, Windows.Forms.BorderStyle.None, Windows.Forms.BorderStyle.FixedSingle)
             End Set
         End Property
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     Public Class StyleController
