@@ -7,7 +7,7 @@ Imports System.Reflection
 Public Class Panel001Tests
 
     ' A text dump of 16 quoted rows and the LED row is drawn into the display picture and hands
-    ' back the LED row without its quotes.
+    ' back the LED row without its quotes; a shorter dump changes nothing.
     Public Shared Sub TestTextDumpDrawsRowsAndGivesLEDs()
         Dim Exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "001_Panel", "src", "bin", "Debug", "net48", "Panel.exe")
         Dim Programm As Assembly = Assembly.LoadFile(Path.GetFullPath(Exe))
@@ -17,6 +17,9 @@ Public Class Panel001Tests
         Dim Args() As Object = {Dump, ""}
         Anzeige.GetType().GetMethod("UpdateDisplay").Invoke(Anzeige, Args)
         Check(CStr(Args(1)) = "12*3", "LED row without quotes")
+        Dim Kurz() As Object = {"""AB""" & vbCrLf & """12*3""", "alt"}
+        Anzeige.GetType().GetMethod("UpdateDisplay").Invoke(Anzeige, Kurz)
+        Check(CStr(Kurz(1)) = "alt", "a dump without its 16 rows leaves the LEDs")
         Dim Bild As Drawing.Bitmap = Anzeige.GetType().GetField("bmp", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Anzeige)
         Dim Schwarz As Integer = 0
         For x = 0 To 11

@@ -21,9 +21,12 @@ Public Class WinREGTests
         Check(RegLSupp.TRegLSupp.ELANTypeCode("ECS-U1615") = ETypeCodes.U1600, "ECS family")
     End Sub
 
-    ' The device server is made by its ProgId; a command that no device answers ends in a send error.
+    ' Without a server nothing opens and every dialog ends in the server error; once made by its
+    ' ProgId, a command that no device answers ends in a send error.
     Public Shared Sub TestDialogWithoutDeviceEndsInSendError()
         Dim Srv As New ELAN_HRSrv.TWinREGServer
+        Check(Not Srv.ELANOpen("COM1"), "no server, no channel")
+        Check(Srv.ELANDialog_ErrNum("aa:dirn_", "") = ELANBase.errServerOpenProblem, "no server")
         Check(Srv.CreateServer(), "server made")
         Check(Srv.ELANOpen("COM1"), "channel open")
         Check(Srv.ELANDialog_ErrNum("aa:dirn_", "") = ELANBase.errSend, "no answer")
