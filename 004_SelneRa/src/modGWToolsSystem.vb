@@ -1091,6 +1091,8 @@ Public Module modGWToolsSystem
     Public Function Execute(fn As String, Optional Args As String = "", Optional ShowMsg As Boolean = False) As Boolean
         Dim p As New ProcessStartInfo
         Dim proc As New Process
+        ' Mono on Unix splits the arguments as a shell does, where \ escapes the next character.
+        If IO.Path.DirectorySeparatorChar = "/"c Then Args = Args.Replace("\", "\\")
         p.Arguments = Args
         p.FileName = fn
         proc.StartInfo = p
