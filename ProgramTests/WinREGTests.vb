@@ -32,4 +32,30 @@ Public Class WinREGTests
         Check(Srv.ELANDialog_ErrNum("aa:dirn_", "") = ELANBase.errSend, "no answer")
     End Sub
 
+    ' The server is one for all programs: a command line that a panel announces on its channel is
+    ' listed through another server object and written by the desktop save until the channel
+    ' closes; Terminate > All's flag, set through one, is seen through the other.
+    Public Shared Sub TestAnnouncedProgramsAndTerminateFlagAreShared()
+        Dim Panel As New ELAN_HRSrv.TWinREGServer
+        Check(Panel.CreateServer() AndAlso Panel.ELANOpen("COM1"), "panel's channel")
+        Panel.NotifyApp("Panel.exe /k 12 /c Std")
+        Dim Control As New ELAN_HRSrv.TWinREGServer
+        Check(Control.CreateServer() AndAlso Control.NotifyListGet().Contains("Panel.exe /k 12 /c Std"), "listed")
+        Dim Dsk As String = Path.GetTempFileName()
+        Check(New frmMain().DesktopSave(Dsk) AndAlso File.ReadAllLines(Dsk).Contains("Panel.exe /k 12 /c Std"), "saved")
+        Control.TerminateApps = True
+        Check(Panel.TerminateApps, "flag seen")
+        Control.TerminateApps = False
+        Panel.ELANClose()
+        Check(Not Control.NotifyListGet().Contains("Panel.exe /k 12 /c Std"), "gone with its channel")
+    End Sub
+
+    ' One key path names one key, with or without its trailing backslash.
+    Public Shared Sub TestRegistryPathWithTrailingBackslashIsTheSameKey()
+        Dim Reg As New modGWToolsSystem.TGWRegistry("WinREGTests")
+        Dim Value As String = Guid.NewGuid().ToString()
+        Reg.WritePathCU("software\WinREGTests\Misc\", "Test", Value)
+        Check(Reg.ReadPathCU("software\WinREGTests\Misc", "Test", "") = Value, "read back")
+    End Sub
+
 End Class

@@ -1250,6 +1250,7 @@ ErrorEnd:
 
         Private Sub WriteKey(ByVal HKLM As Boolean, ByVal FullPath As String, ByVal KeyName As String, ByVal newvalue As String)
             ' Prüft, ob der Abschnitt vorhanden ist und schreibt den Wert
+            FullPath = FullPath.TrimEnd("\"c) ' with or without its trailing \, one key
             If HKLM Then RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(FullPath, True) Else RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(FullPath, True)
             ' A missing key is created. On LocalMachine the creation sits in a Try because writing
             ' there usually needs elevated rights; if it fails, the value is dropped without
@@ -1273,6 +1274,7 @@ ErrorEnd:
 
         Private Function ReadKey(ByVal HKLM As Boolean, ByVal FullPath As String, ByVal KeyName As String, ByVal DefaultVal As String) As String
             ' Liest den Eintrag aus der Registry aus.
+            FullPath = FullPath.TrimEnd("\"c)
             If HKLM Then RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(FullPath, False) Else RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(FullPath, False)
             If IsNothing(RegKey) Then Return DefaultVal
             ' Both a missing key (returned above) and a missing value yield DefaultVal.

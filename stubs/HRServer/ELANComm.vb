@@ -1,7 +1,12 @@
 ' Plain stand-in for the device communication server (ProgId HRServer.ELANComm), which is not
 ' available here. It opens channels on any connection name, but no device is behind them: a sent
 ' command gets no answer, so the channel stays ready and the caller reports "no answer from device".
+' The list of announced programs and the terminate flag belong to the server, which is one process
+' for every program on the machine: here they lie in one plain text file in the temp folder that
+' each call reads and writes. Its first line is the flag, then comes one line per open channel:
+' process id.server object:channel, a tab, the command line announced on that channel.
 Imports System.Collections.Generic
+Imports System.Linq
 
 Public Class ELANComm
     Private Const BEREIT As Short = 3
@@ -10,9 +15,52 @@ Public Class ELANComm
     Private Timeouts As New Dictionary(Of Short, Integer)
     Private Frames As New Dictionary(Of Short, Short)
     Private Translates As New Dictionary(Of Short, Short)
-    Private Apps As New List(Of String)
+    Private Shared ReadOnly Gemeinsam As String = IO.Path.Combine(IO.Path.GetTempPath(), "HRServer-ELANComm.txt")
+    Private Shared Objekte As Integer = 0
+    Private ReadOnly Objekt As String = Diagnostics.Process.GetCurrentProcess().Id & "." & Threading.Interlocked.Increment(Objekte) & ":"
 
+    ' Reads the shared file under a lock, without the channels of programs that have ended; Aendern
+    ' may change the lines, which are then written back.
+    Private Shared Function Teilen(Optional ByVal Aendern As Action(Of List(Of String)) = Nothing) As List(Of String)
+        Do
+            Try
+                Using Datei As New IO.FileStream(Gemeinsam, IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.None)
+                    Dim Zeilen As New List(Of String)(New IO.StreamReader(Datei).ReadToEnd().Split(New String() {vbLf}, StringSplitOptions.RemoveEmptyEntries))
+                    If Zeilen.Count = 0 Then Zeilen.Add("False")
+                    Zeilen.RemoveAll(Function(Zeile) Zeile.Contains(vbTab) AndAlso Not Laeuft(Zeile))
+                    If Aendern IsNot Nothing Then
+                        Aendern(Zeilen)
+                        Datei.SetLength(0)
+                        Dim Schreiber As New IO.StreamWriter(Datei)
+                        Schreiber.Write(String.Join(vbLf, Zeilen))
+                        Schreiber.Flush()
+                    End If
+                    Return Zeilen
+                End Using
+            Catch ex As IO.IOException
+                Threading.Thread.Sleep(10)
+            End Try
+        Loop
+    End Function
+
+    Private Shared Function Laeuft(ByVal Zeile As String) As Boolean
+        Try
+            Diagnostics.Process.GetProcessById(CInt(Zeile.Substring(0, Zeile.IndexOf("."c))))
+            Return True
+        Catch ex As ArgumentException
+            Return False
+        End Try
+    End Function
+
+    ' Set by one program, seen by all; cleared when a channel opens while none is open.
     Public Property CTerminateApps As Boolean
+        Get
+            Return Teilen()(0) = "True"
+        End Get
+        Set(ByVal value As Boolean)
+            Teilen(Sub(Zeilen) Zeilen(0) = value.ToString())
+        End Set
+    End Property
 
     Public Function SAbout(ByVal WithServerVer As String) As String
         Return "Device communication server stand-in"
@@ -24,11 +72,16 @@ Public Class ELANComm
             Neu += 1S
         Loop
         Kanaele(Neu) = ConnName
+        Teilen(Sub(Zeilen)
+                   If Zeilen.Count = 1 Then Zeilen(0) = "False"
+                   Zeilen.Add(Objekt & Neu & vbTab)
+               End Sub)
         Return Neu
     End Function
 
     Public Sub CClose(ByVal KNr As Short)
         Kanaele.Remove(KNr)
+        Teilen(Sub(Zeilen) Zeilen.RemoveAll(Function(Zeile) Zeile.StartsWith(Objekt & KNr & vbTab)))
     End Sub
 
     Public Function CGetConnection(ByVal KNr As Short) As String
@@ -85,13 +138,18 @@ Public Class ELANComm
         Return False
     End Function
 
-    ' Each program that starts on a channel leaves its command line here.
+    ' Each program that starts on a channel leaves its command line here, in place of the one
+    ' announced on that channel before.
     Public Sub CNotifyApp(ByVal KNr As Short, ByVal LaunchCmd As String)
-        Apps.Add(LaunchCmd)
+        Teilen(Sub(Zeilen)
+                   Dim i As Integer = Zeilen.FindIndex(Function(Zeile) Zeile.StartsWith(Objekt & KNr & vbTab))
+                   If i > 0 Then Zeilen(i) = Objekt & KNr & vbTab & LaunchCmd
+               End Sub)
     End Sub
 
     ' Hands out one entry per call: First starts the walk, AktKey names the entry handed out last.
     Public Function CGetApps(ByRef First As Boolean, ByRef AktKey As String) As Boolean
+        Dim Apps As List(Of String) = Teilen().Skip(1).Select(Function(Zeile) Zeile.Substring(Zeile.IndexOf(vbTab) + 1)).Where(Function(Cmd) Cmd <> "").Distinct().ToList()
         Dim Index As Integer = If(First, 0, Apps.IndexOf(AktKey) + 1)
         First = False
         If Index >= Apps.Count Then AktKey = "" : Return False
