@@ -224,6 +224,8 @@ Public Class frmRegler
         'Regler
         LEDs_Std = New modMain.TViewLED(Me, panStdLED, 8, Dummy, modMain.EAntwortCodierung.GWSterne, FarbCodes, "", "LED ", 5, 55, 0, frmPanelBase.TVIEW_MODI.ViewWideY, False, 64, Nothing)
         LEDs_Std.Setup(-1, "", "regledfu## *", False, modMain.EAntwortCodierung.GWSterne, modMain.EAntwortCodierung.CrLf, ELAN_HRSrv.EEAKategorie.Andere)
+        Rel_Std = New modMain.TViewLED(Me, New System.Windows.Forms.Panel, 8, Dummy, FarbCodes, "Rel ", frmPanelBase.TVIEW_MODI.ViewWideY, 0, 0)
+        Eing_Std = New modMain.TViewLED(Me, New System.Windows.Forms.Panel, 8, Dummy, FarbCodes, "E ", frmPanelBase.TVIEW_MODI.ViewWideY, 0, 0)
 
         'Ausnleiter
         Dim AfFarbAuto2() As System.Drawing.Color = {Color.Red, Color.Green, Color.Orange}

@@ -200,7 +200,7 @@ Public Class frmTM
                 For i = 0 To MaxNdx1
                     ' Val gives 0 for a line that does not start with a number. Tap position is
                     ' shown without decimals.
-                    Me.Controls.Item("txtVal" & i).Text = Format(Val(GWString.TGWString.TBlock.ExtrLine(Antwort)) * Faktoren1(j), IIf(i = 0, "0", "0.0"))
+                    Me.Controls.Item("txtVal" & i).Text = Format(Val(GWString.TGWString.TBlock.ExtrLine(Antwort)) * Faktoren1(i), IIf(i = 0, "0", "0.0"))
                     If i = 3 Then
                         If Me.Controls.Item("txtVal" & i).Text = "-1" Then
                             Me.Controls.Item("txtVal" & i).Text = "---"

@@ -192,7 +192,7 @@ Module modMain
 			' view without COM3 cards, and vp keeps that change for later passes.
 			If vp.PanelView = EPanelViews.TM Then
 				Select Case Station.TypeCode
-					Case ETypeCodes.Pan_E, ETypeCodes.Pan_D, ETypeCodes.Reg_LEDoIO, ETypeCodes.Reg_DAA
+					Case ETypeCodes.Regler, ETypeCodes.Pan_D, ETypeCodes.Reg_DM, ETypeCodes.Reg_DPA
 					Case Else
 						vp.PanelView = EPanelViews.StdNoIO
 						vp.PanelViewAddon = EPanelAddons.KeinCOM3
@@ -206,7 +206,7 @@ Module modMain
 				frmEOR.DoDialog(Station, vp)
 			Else
 				Select Case Station.TypeCode
-					Case ETypeCodes.Pan_E, ETypeCodes.Reg_LEDoIO
+					Case ETypeCodes.Regler, ETypeCodes.Reg_DM
 						StildDP = False
 						If StildDP Then
 							frmRegler.DoDialog(Station, vp)
@@ -214,13 +214,13 @@ Module modMain
 							frmRegler.DoDialog(Station, vp)
 						End If
 
-					Case ETypeCodes.Pan_D, ETypeCodes.Reg_DA, ETypeCodes.Reg_DAA
+					Case ETypeCodes.Pan_D, ETypeCodes.Reg_DA, ETypeCodes.Reg_DPA
 						frmRegDA.DoDialog(Station, vp)
 					Case ETypeCodes.Pan_DA
 						frmPanda.DoDialog(Station, vp)
 					Case ETypeCodes.Reg_DP
 						frmRegDP.DoDialog(Station, vp)
-					Case ETypeCodes.Pan_F, ETypeCodes.Pan_FI				  'DPQ_ASE Serie
+					Case ETypeCodes.PQI_D, ETypeCodes.PQI_DA				  'DPQ_ASE Serie
 						frmPQID.DoDialog(Station, vp)
 					Case ETypeCodes.Reg_DPA
 						frmEOR.DoDialog(Station, vp)
@@ -2149,15 +2149,15 @@ L0: 	Return RetValue
 			Select Case DevKat
 				Case ELAN_HRSrv.EEAKategorie.Ausgang
 					Select Case dev.TypeCode
-						Case ETypeCodes.Pan_E
+						Case ETypeCodes.Regler
 							Return 9
 						Case ETypeCodes.Pan_D
 							Return 11
 						Case ETypeCodes.Pan_DA
 							Return 18
-						Case ETypeCodes.Reg_LEDoIO
+						Case ETypeCodes.Reg_DM
 							Return 12
-						Case ETypeCodes.Reg_DAA
+						Case ETypeCodes.Reg_DPA
 							Return 11
 						Case Else
 					End Select
@@ -2167,15 +2167,15 @@ L0: 	Return RetValue
 					Return 6
 				Case ELAN_HRSrv.EEAKategorie.Eingang
 					Select Case dev.TypeCode
-						Case ETypeCodes.Pan_E
+						Case ETypeCodes.Regler
 							Return 12
 						Case ETypeCodes.Pan_D
 							Return 12
 						Case ETypeCodes.Pan_DA
 							Return 1
-						Case ETypeCodes.Reg_LEDoIO
+						Case ETypeCodes.Reg_DM
 							Return 12
-						Case ETypeCodes.Reg_DAA
+						Case ETypeCodes.Reg_DPA
 							Return 12
 						Case Else
 					End Select

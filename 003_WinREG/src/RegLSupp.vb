@@ -336,6 +336,8 @@ Friend Module RegLSupp
                     End If
                 Case "pqi-da"
                     Return ETypeCodes.PQI_DA
+                Case "pan-da"
+                    Return ETypeCodes.Pan_DA
             End Select
             bar = LCase(Left(bar, 5))
             Select Case bar
@@ -371,6 +373,7 @@ Friend Module RegLSupp
                 Case ETypeCodes.Regler : Return "REG-D"
                 Case ETypeCodes.Reg_DA : Return "REG-DA"
                 Case ETypeCodes.Pan_D : Return "PAN-D"
+                Case ETypeCodes.Pan_DA : Return "PAN-DA"
                 Case ETypeCodes.Reg_DM : Return "REG-DM"
                 Case ETypeCodes.Reg_DMA : Return "REG-DMA"
                 Case ETypeCodes.Reg_DP : Return "REG-DP"

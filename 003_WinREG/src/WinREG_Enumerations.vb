@@ -53,11 +53,7 @@ Public Enum ETypeCodes
     Reg_DE ' small eor for Netfit (all inputs togehter)
     U1600
     U1601
-    Pan_E
     Pan_DA
-    Pan_F
-    Pan_FI
-    Reg_LEDoIO
     Reg_DAA
     EOL_D
     LS100

@@ -1,6 +1,8 @@
 ' Plain stand-in for the device communication server (ProgId HRServer.ELANComm), which is not
-' available here. It opens channels on any connection name, but no device is behind them: a sent
-' command gets no answer, so the channel stays ready and the caller reports "no answer from device".
+' available here. It opens channels on any connection name; behind its standard connection (also
+' opened by an empty name) lies the bus of stand-in devices (StandInDevice), elsewhere no device: a
+' command sent there gets no answer, so the channel stays ready and the caller reports "no answer".
+' A command starts with the device address ("A1:", or "aa:" for the device at the connection).
 ' The list of announced programs and the terminate flag belong to the server, which is one process
 ' for every program on the machine: here they lie in one plain text file in the temp folder that
 ' each call reads and writes. Its first line is the flag, then comes one line per open channel:
@@ -9,7 +11,10 @@ Imports System.Collections.Generic
 Imports System.Linq
 
 Public Class ELANComm
+    Public Const StandardConnection As String = "Stand-in bus"
+    Private Const ANTWORT_LIEGT_AN As Short = 0
     Private Const BEREIT As Short = 3
+    Private Antworten As New Dictionary(Of Short, String)
 
     Private Kanaele As New Dictionary(Of Short, String)
     Private Timeouts As New Dictionary(Of Short, Integer)
@@ -71,7 +76,7 @@ Public Class ELANComm
         Do While Kanaele.ContainsKey(Neu)
             Neu += 1S
         Loop
-        Kanaele(Neu) = ConnName
+        Kanaele(Neu) = If(ConnName = "", StandardConnection, ConnName)
         Teilen(Sub(Zeilen)
                    If Zeilen.Count = 1 Then Zeilen(0) = "False"
                    Zeilen.Add(Objekt & Neu & vbTab)
@@ -117,14 +122,21 @@ Public Class ELANComm
 
     Public Sub CSend(ByVal KNr As Short, ByVal SendStr As String)
         If Not Kanaele.ContainsKey(KNr) Then Throw New ArgumentException("Channel " & KNr & " is not open.")
+        Antworten.Remove(KNr)
+        Dim Pos As Integer = SendStr.IndexOf(":"c)
+        If Kanaele(KNr) <> StandardConnection OrElse Pos < 1 OrElse Pos > 2 Then Exit Sub
+        Dim Adresse As String = SendStr.Substring(0, Pos + 1).ToUpper()
+        Dim Geraet As StandInDevice = If(Adresse = "AA:", StandInDevice.Bus(0), StandInDevice.Bus.Find(Function(G) G.Kenn = Adresse))
+        If Geraet IsNot Nothing Then Antworten(KNr) = Geraet.Answer(SendStr.Substring(Pos + 1))
     End Sub
 
     Public Function CStatus(ByVal KNr As Short) As Short
-        Return BEREIT
+        Return If(Antworten.ContainsKey(KNr), ANTWORT_LIEGT_AN, BEREIT)
     End Function
 
     Public Function CReceive(ByVal KNr As Short) As String
-        Return ""
+        CReceive = ""
+        If Antworten.TryGetValue(KNr, CReceive) Then Antworten.Remove(KNr)
     End Function
 
     Public Function CErrStatus(ByVal KNr As Short) As Integer

@@ -1,7 +1,7 @@
 ' Stand-in for the connection list of the device communication server's support library (HRSupport),
-' which is not available here. No connections are configured, so OpenIt finds none.
+' which is not available here. It knows the one connection of the stand-in server, its standard one.
 Public Class TConnections
-    Public ItemStd As TConnection
+    Public ItemStd As New TConnection With {.name = HRServer.ELANComm.StandardConnection}
 
     Public Function OpenIt() As Boolean
         Return ItemStd IsNot Nothing
@@ -19,8 +19,7 @@ Public Class TConnection
     Public name As String = ""
 End Class
 
-' Stand-in for the connection choice dialog of HRSupport. It offers the standard connection when one
-' is configured; as none is here, ShowConnections returns "" like a cancelled choice.
+' Stand-in for the connection choice dialog of HRSupport: it chooses the standard connection.
 Public Class TConnectionDialog
     Public Function ShowConnections() As String
         Dim Conns As New TConnections
