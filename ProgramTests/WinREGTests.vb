@@ -16,9 +16,15 @@ Public Class WinREGTests
 
     ' The type name written to files must read back as the same type; no type gives "---".
     Public Shared Sub TestTypeNamesReadBack()
-        Check(RegLSupp.TRegLSupp.ELANTypeCode(RegLSupp.TRegLSupp.ELANTypeString(ETypeCodes.Regler)) = ETypeCodes.Regler, "REG-D")
         Check(RegLSupp.TRegLSupp.ELANTypeString(ETypeCodes.None) = RegLSupp.KENN_KEINE, "none")
         Check(RegLSupp.TRegLSupp.ELANTypeCode("ECS-U1615") = ETypeCodes.U1600, "ECS family")
+        ' Each type string yields the code whose panel form the panels open, PANDA's frmPanda included.
+        Dim Codes() As ETypeCodes = {ETypeCodes.Regler, ETypeCodes.Reg_DM, ETypeCodes.Reg_DA, ETypeCodes.Reg_DMA, ETypeCodes.Reg_DP, ETypeCodes.Reg_DPA,
+                                     ETypeCodes.Pan_D, ETypeCodes.Pan_DA, ETypeCodes.PQI_D, ETypeCodes.PQI_DA, ETypeCodes.EOR_D}
+        For Each Code As ETypeCodes In Codes
+            Check(RegLSupp.TRegLSupp.ELANTypeCode(RegLSupp.TRegLSupp.ELANTypeString(Code)) = Code, Code.ToString())
+        Next
+        Check(RegLSupp.TRegLSupp.ELANTypeCode("PAN-DA") = ETypeCodes.Pan_DA, "PANDA")
     End Sub
 
     ' Without a server nothing opens and every dialog ends in the server error; once made by its
