@@ -856,7 +856,7 @@ Public Class frmPanelBase
             CmdLineCreate = Me.GetViewString(Me.BaseViewParams.PanelView)
         End If
 
-        Return My.Application.Info.DirectoryPath & "\panel.exe  /k" & DevCurr.KennName & " /x" & Me.Left & " /y" & Me.Top & " /f" & TGWFormat.FormatPoint(Me.BaseViewParams.Faktor, "0.00") & " /c""" & ELAN_HRSrv.WinREGSrv.ConnGetCurr(-29) & """ /v" & CmdLineCreate
+        Return My.Application.Info.DirectoryPath & "\Panel.exe  /k" & DevCurr.KennName & " /x" & Me.Left & " /y" & Me.Top & " /f" & TGWFormat.FormatPoint(Me.BaseViewParams.Faktor, "0.00") & " /c""" & ELAN_HRSrv.WinREGSrv.ConnGetCurr(-29) & """ /v" & CmdLineCreate
 
     End Function
 

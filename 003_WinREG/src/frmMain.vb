@@ -401,7 +401,7 @@ Public Class frmMain
 
                     If CancelDSKLoad Then Return False
 
-                    cmd = TGWString.Copy2Delim(line.ToString, " /")
+                    cmd = TGWString.Copy2Delim(line.ToString, " /").Trim
                     Parm = "/" & TGWString.CopyFromDelim(line.ToString, " /")
 
                     ' A failing start is ignored, so the remaining apps are still launched.

@@ -535,6 +535,8 @@ ErrorEnd:
         ' With the framework default UseShellExecute=True, documents open in their associated
         ' program and executables start directly.
         Start.Arguments = Args
+        ' Mono on Unix takes the program's folder from the path as given, so \ becomes /.
+        If IO.Path.DirectorySeparatorChar = "/"c Then fn = fn.Replace("\", "/")
         Start.FileName = fn
         p.StartInfo = Start
         Try
