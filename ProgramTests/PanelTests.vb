@@ -2,15 +2,6 @@ Imports Panel
 
 Public Class PanelTests
 
-    ' Each LED takes its colour from the RegL colour list at its channel, counted from 1.
-    Public Shared Sub TestLEDColorsFollowTheirChannels()
-        Dim Farben()() As Drawing.Color = Nothing
-        modMain.TViewLED.xxxArschVorNew2(Farben, 2, New Integer() {2, 3, 1}, New Integer() {0, 2, 1})
-        Check(Farben.Length = 2, "one entry per LED")
-        Check(Farben(0)(0) = Drawing.Color.Orange, "LED 0 on channel 2")
-        Check(Farben(1)(0) = Drawing.Color.Green, "LED 1 on channel 1")
-    End Sub
-
     ' The panel's start: through the server's standard connection (the stand-in bus here) it finds
     ' the entry device and names its type; the device choice lists every device on the bus.
     Public Shared Sub TestStartFindsTheEntryDeviceAndTheChoiceListsTheBus()
@@ -61,6 +52,44 @@ Public Class PanelTests
             Next
         Next
         Check(Schwarz > 0, "display drawn")
+    End Sub
+
+    ' The I/O view (PanelShow 15): the scan of a REG-D makes its relay, input, LED and analog views;
+    ' the polling brings the channels' names, units, values and LED colours, and a relay switched
+    ' through the server shows in the relay view.
+    Public Shared Sub TestIOViewShowsTheChannelsAndASwitchedRelay()
+        modMain.Init()
+        FontsDef.DefineFonts()
+        modGWToolsSystem.Reg.WriteCU("Misc", "PanelShow", "15")
+        Check(Panel.ELAN_HRSrv.WinREGSrv.CreateServer() AndAlso Panel.ELAN_HRSrv.WinREGSrv.ELANOpen("", -29), "standard connection")
+        Dim Station As New Panel.TDevice("A:", "REG-D", "2.31")
+        Dim Form As New frmRegler
+        Dim LEDs As Reflection.FieldInfo = GetType(modMain.TViewLED).GetField("LEDs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim Vorher As Boolean = True
+        Dim Texte As String = ""
+        Dim Schritt As Integer = 0
+        Dim Uhr As New Windows.Forms.Timer With {.Interval = 5000}
+        AddHandler Uhr.Tick, Sub()
+                                 Schritt += 1
+                                 Dim V() As modViewMan.TViewBase = Form.COM3ViewManager.COM3Views
+                                 If Schritt = 1 Then
+                                     Vorher = LEDs.GetValue(V(0))(2).StateOn
+                                     Form.RelaisToggle(2)
+                                 Else
+                                     Uhr.Stop()
+                                     Texte = String.Join("|", V(0).Frame.Controls("txtLED2").Text, V(1).Frame.Controls("txtLED0").Text, V(2).Frame.Controls("txtLED8").Text,
+                                                         V(3).Frame.Controls("txtLED0").Text, V(3).Frame.Controls("txtLEDUnit0").Text, V(3).Frame.Controls("txtValue0").Text)
+                                     Form.Hide()
+                                 End If
+                             End Sub
+        Uhr.Start()
+        Form.DoDialog(Station, New TViewParams With {.PanelView = EPanelViews.WithIO})
+        modGWToolsSystem.Reg.DelKeyCU("Misc", "PanelShow")
+        Dim Views() As modViewMan.TViewBase = Form.COM3ViewManager.COM3Views
+        Check(Views.Length = 4 AndAlso Views(0).ItemCount = 8 AndAlso Views(1).ItemCount = 8 AndAlso Views(2).ItemCount = 18 AndAlso Views(3).ItemCount = 6, "four views with the device's channels")
+        Check(Texte = "Alarm U<|Auto|(9) Auto|Voltage|kV|110.00", "names, unit and value: " & Texte)
+        Check(LEDs.GetValue(Views(2))(0).State = modViewMan.ColorIndex.Grün AndAlso LEDs.GetValue(Views(1))(0).StateOn, "LED in its channel's colour, input on")
+        Check(Not Vorher AndAlso LEDs.GetValue(Views(0))(2).StateOn, "switched relay")
     End Sub
 
 End Class

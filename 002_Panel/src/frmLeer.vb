@@ -59,6 +59,8 @@ Public Class frmLeer
             Case ERegL_Dialoge.Dlg_COM3
                 'COM3
                 COM3ViewManager.COM3Update(Antwort)
+            Case ERegL_Dialoge.Dlg_COM3Descr
+                COM3ViewManager.COM3UpdateDescr(Antwort, ELAN_HRSrv.EEAKategorie.Andere)
             Case ERegL_Dialoge.Dlg_Device
                 SuddenDeviceChange()
             Case ERegL_Dialoge.Dlg_Userdefined

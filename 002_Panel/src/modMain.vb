@@ -222,7 +222,7 @@ Module modMain
 						frmRegDP.DoDialog(Station, vp)
 					Case ETypeCodes.PQI_D, ETypeCodes.PQI_DA				  'DPQ_ASE Serie
 						frmPQID.DoDialog(Station, vp)
-					Case ETypeCodes.Reg_DPA
+					Case ETypeCodes.EOR_D
 						frmEOR.DoDialog(Station, vp)
 					Case Else
 						' An unsupported type ends the loop instead of repeating without a form.

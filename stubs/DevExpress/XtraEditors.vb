@@ -97,6 +97,7 @@ Namespace DevExpress.XtraEditors
 
         Public Sub New()
             Appearance = New Utils.AppearanceObject(Me)
+            Font = New Drawing.Font(Font.FontFamily, 7)
         End Sub
 
         Public Shadows Property BorderStyle As Global.DevExpress.XtraEditors.Controls.BorderStyles
