@@ -464,12 +464,15 @@ Module GWString
                 Return AktuelleZeile.Substring(p, AktuelleZeile.IndexOf(EndTag, p) - p)
             Else
 
-                ' When EndTag is not on this line the rest of AktuelleZeile is not used:
-                ' TagGetText reads on from the reader's position after that line, and
-                ' AktuelleZeile is not updated.
-                s = TagGetText(text, "<", ">")
+                ' When EndTag is not on this line, the rest of AktuelleZeile and the trimmed
+                ' lines that follow are joined up to EndTag.
+                s = AktuelleZeile.Substring(p)
+                While s.IndexOf(EndTag) < 0
+                    AktuelleZeile = text.ReadLine.Trim
+                    s &= AktuelleZeile
+                End While
 
-                Return s
+                Return s.Substring(0, s.IndexOf(EndTag))
             End If
 
 
@@ -528,7 +531,7 @@ Module GWString
             ' on to the next tag.
             If Convert.ToChar(text.Peek) = OpenBrace Then : Return "" : End If
 
-            While Convert.ToChar(text.Peek) <> OpenBrace And text.Peek > -1
+            While text.Peek > -1 AndAlso Convert.ToChar(text.Peek) <> OpenBrace
                 c &= Convert.ToChar(text.Read)
             End While
 
@@ -564,7 +567,7 @@ Module GWString
         Shared Sub TagSkipTag(ByRef text As TextReader, _
                       Optional ByVal CloseBrace As String = ">")
 
-            While Convert.ToChar(text.Peek) <> CloseBrace And text.Peek > -1
+            While text.Peek > -1 AndAlso Convert.ToChar(text.Peek) <> CloseBrace
                 text.Read()
             End While
             text.Read()
