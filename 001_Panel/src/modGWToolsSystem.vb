@@ -62,7 +62,7 @@ Public Module modGWToolsSystem
     ''' ANSI shell entry point that fills a caller-supplied string buffer with the folder path,
     ''' ended by a null character.
     ''' </summary>
-    Private Declare Function SHGetSpecialFolderPath Lib "SHELL32.DLL" Alias "SHGetSpecialFolderPathA" (ByVal hWnd As Long, ByVal lpszPath As String, ByVal nFolder As Integer, ByVal fCreate As Boolean) As Boolean
+    Private Declare Function SHGetSpecialFolderPath Lib "SHELL32.DLL" Alias "SHGetSpecialFolderPathA" (ByVal hWnd As IntPtr, ByVal lpszPath As String, ByVal nFolder As Integer, ByVal fCreate As Boolean) As Boolean
 
     ''' <summary>
     ''' Returns the shell folder path after it passes through GWString.TGWString.DirFormCheck, or ""
@@ -78,7 +78,8 @@ Public Module modGWToolsSystem
         GetSpecialFolderA = ""
 
         Try
-            ok = SHGetSpecialFolderPath(0&, lpFolderPath, eSpecialFolder, False)
+            ok = SHGetSpecialFolderPath(IntPtr.Zero, lpFolderPath, eSpecialFolder, False)
+            If Not ok Then Return ""
             ' The text before the first null character is the path; the spaces the buffer was
             ' padded with come after it and are dropped.
             If Not (Trim(lpFolderPath) = Chr(0)) Then
@@ -135,8 +136,8 @@ Public Module modGWToolsSystem
     ''' </summary>
     Public Class TGWRegistry
         ''' <summary>
-        ''' Holds the key opened by the most recent call; each helper overwrites it and none of them
-        ''' closes it.
+        ''' Holds the key opened by the most recent call; each helper overwrites it and closes it
+        ''' when done.
         ''' </summary>
         Private RegKey As Microsoft.Win32.RegistryKey
         Private RegProjectFull As String  'Hauptverzeichnis "Software\".
@@ -174,6 +175,7 @@ Public Module modGWToolsSystem
                 End If
             End If
             RegKey.SetValue(KeyName, newvalue)
+            RegKey.Close()
         End Sub
 #End Region
 
@@ -191,7 +193,8 @@ Public Module modGWToolsSystem
             If IsNothing(RegKey) Then
                 Return DefaultVal
             Else
-                Return RegKey.GetValue(KeyName, DefaultVal).ToString
+                ReadKey = RegKey.GetValue(KeyName, DefaultVal).ToString
+                RegKey.Close()
             End If
         End Function
 
@@ -212,6 +215,7 @@ Public Module modGWToolsSystem
                 RegKey.DeleteValue(KeyName, False)
             Catch e As Exception
             End Try
+            RegKey.Close()
         End Sub
 
         ''' <summary>
@@ -228,6 +232,7 @@ Public Module modGWToolsSystem
                 SubKeyList = Nothing
             Else
                 SubKeyList = RegKey.GetSubKeyNames()
+                RegKey.Close()
             End If
         End Function
 
@@ -692,7 +697,7 @@ Public Module modGWToolsSystem
             strLocation = strLocation & "?subject=" & Betreff
         End If
         If MailText <> "" Then
-            strLocation = strLocation & "&body=" & MailText
+            strLocation = strLocation & IIf(Betreff <> "", "&", "?") & "body=" & MailText
         End If
 
         Try
@@ -838,8 +843,8 @@ Public Module modGWToolsSystem
         End Function
 
         ''' <summary>
-        ''' SPath is both the starting folder and the result; only on OK is it replaced and written
-        ''' to RegFolderOpen, which with an empty RegSection lands directly under the project key.
+        ''' SPath is both the starting folder and the result; only on OK is it replaced, and written
+        ''' to RegFolderOpen when SetParams has set a section.
         ''' </summary>
         Function OpenPath(ByRef SPath As String) As Boolean
             Using FolderDlg As New System.Windows.Forms.FolderBrowserDialog
@@ -849,7 +854,7 @@ Public Module modGWToolsSystem
                     If .ShowDialog = Windows.Forms.DialogResult.OK Then
                         SPath = .SelectedPath
                         OpenPath = True
-                        Reg.WriteCU(RegSection, RegFolderOpen, SPath)
+                        If RegSection <> "" Then Reg.WriteCU(RegSection, RegFolderOpen, SPath)
                     End If
                 End With
             End Using
@@ -864,7 +869,7 @@ Public Module modGWToolsSystem
 
             Dim aDir As String
 
-            fdlg = IIf(ShowTheOpenDlg, New OpenFileDialog, New SaveFileDialog)
+            fdlg = If(ShowTheOpenDlg, CType(New OpenFileDialog, FileDialog), CType(New SaveFileDialog, FileDialog))
             With fdlg
                 ' Only the open dialog insists that the file exists; the save dialog accepts new
                 ' names.
@@ -891,6 +896,7 @@ Public Module modGWToolsSystem
                     End If
                 End If
             End With
+            fdlg.Dispose()
         End Function
 
         ''' <summary>
@@ -1400,9 +1406,9 @@ Public Module modGWToolsSystem
 
 
 #Region "MPX Player"
-    Private Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Long) As Long
+    Private Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Integer) As Integer
 
-    Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpszCommand As String, ByVal lpszReturnString As String, ByVal cchReturnLength As Long, ByVal hwndCallback As Long) As Long
+    Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpszCommand As String, ByVal lpszReturnString As String, ByVal cchReturnLength As Integer, ByVal hwndCallback As IntPtr) As Integer
 
     ''' <summary>
     ''' Opens the file through MCI as an MPEGVideo device under sAlias and starts it from the
