@@ -5,7 +5,7 @@ Public Class frmAbout
             Me.Text = "About " & .AppName
 
             Dim Appname As String = .PacketName
-            If Appname <> "" Then Appname = Appname & " " & .AppName
+            If Appname <> "" Then Appname = Appname & " " & .AppName Else Appname = .AppName
             txtAppName.Text = Appname
 
             Dim strCopy As String = "© "
