@@ -13,7 +13,7 @@ Public Class frmEOR
     '----------------------------------------------------------------------------------
     Friend Overrides Function DoDialog(ByRef Station As TDevice, ByRef ViewParams As TViewParams) As Boolean
         Dim Ret As Boolean = False
-        MyBase.DoDialog(Station, ViewParams)
+        Ret = MyBase.DoDialog(Station, ViewParams)
 
         If Station.TypeCode = ETypeCodes.Pan_D Then
             txtStation.Text = "PAN-D"
@@ -54,6 +54,7 @@ Public Class frmEOR
         ViewParams = BaseViewParams
         Station = DevNext
         Close()
+        Return Ret
     End Function
     '----------------------------------------------------------------------------------
     Friend Overrides Sub UpdatePanel()
@@ -79,6 +80,8 @@ Public Class frmEOR
                     SuddenDeviceChange()
                 Case ERegL_Dialoge.Dlg_COM3
                     COM3ViewManager.COM3Update(Antwort)
+                Case ERegL_Dialoge.Dlg_COM3Descr
+                    COM3ViewManager.COM3UpdateDescr(Antwort, ELAN_HRSrv.EEAKategorie.Andere)
             End Select
         End If
 

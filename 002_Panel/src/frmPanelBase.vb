@@ -135,7 +135,7 @@ Public Class frmPanelBase
         Me.SendeStop = False
 
         LogFile.WriteLine("Ende DoDialog frmBase", False)
-
+        Return True
     End Function
 
     ''' <summary>
