@@ -30,7 +30,7 @@ Public Class frmPQID
     Dim Formate1_UU() As String = {"### ### ##0", "### ### ##0", "### ### ##0", "### ### ##0", _
                                       "### ### ##0", "### ### ##0", "### ### ##0", "### ### ##0"}
     Dim Formate2_UU() As String = {"### ### ##0", "### ### ##0", "### ### ##0", "### ### ##0", _
-                                  "### ### ##0", "### ### ##0", "### ### ##0", "### ### ##0", "0.000"}
+                                  "### ### ##0", "### ### ##0", "### ### ##0", "0.000"}
 
     Friend Overrides Function DoDialog(ByRef Station As TDevice, ByRef ViewParams As TViewParams) As Boolean
         ' Layout is chosen before the controls exist: a device that fails the version query counts
