@@ -225,7 +225,7 @@ Public Class frmPanelBase
             CmdSplit.COM3_Cmds = COM3_Cmds
 
             For i As Integer = 0 To COM3_Cmds.GetUpperBound(0)
-                CmdSplit.COM3_Cmds(i).Trim()
+                CmdSplit.COM3_Cmds(i) = CmdSplit.COM3_Cmds(i).Trim()
                 If TGWString.Mid(CmdSplit.COM3_Cmds(i), 0, 1, -1) <> ";" Then
                     CmdSplit.COM3_Cmds(i) = ";" & CmdSplit.COM3_Cmds(i)
                 End If
@@ -263,7 +263,7 @@ Public Class frmPanelBase
 
     ''' <summary>
     ''' The timer is disabled so no tick can start while the server calls run. TimerDialogAsync
-    ''' turns it back on at its end.
+    ''' turns it back on at its end unless sending was stopped.
     ''' </summary>
     Private Sub tmrZentral_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrZentral.Tick
         Me.tmrZentral.Enabled = False
@@ -351,7 +351,7 @@ Public Class frmPanelBase
 
         End If
 
-        Me.tmrZentral.Enabled = True
+        If Not Me.SendeStop Then Me.tmrZentral.Enabled = True
     End Sub
 
     Private Sub BereitNachProblem()
