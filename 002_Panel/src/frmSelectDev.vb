@@ -126,7 +126,13 @@ Public Class frmSelectDev
         '
         CursorDefault()
         '
-        If (VName = "") Then Kanal2 = -1 : Return False Else Return True
+        If (VName = "") Then
+            If Kanal2 > -1 Then WinREGSrv.ELANClose(Kanal2)
+            Kanal2 = -1
+            Return False
+        Else
+            Return True
+        End If
         '
     End Function
 #End Region
@@ -166,7 +172,7 @@ Public Class frmSelectDev
         '
         If SelOpenConn(ConnCurr) Then
             edtConnection.Text = ConnCurr
-            FillList(ErrMsg)
+            If Not FillList(ErrMsg) AndAlso ErrMsg <> "" Then ShowErrorInDevList(ErrMsg)
         Else
             ' A cancelled connection choice ends the whole dialog with Cancel.
             DialogResult = Windows.Forms.DialogResult.Cancel
@@ -359,7 +365,7 @@ Public Class frmSelectDev
         ' as text in the device list.
         If ConnOpenKNr(ConnCurr, Kanal2) Then
             LogFile.WriteLine("Kanal neu: " & Kanal2, False)
-            FillList(ErrMsg)
+            If Not FillList(ErrMsg) AndAlso ErrMsg <> "" Then ShowErrorInDevList(ErrMsg)
         Else
             '
             ' Keine Verbindung gefunden
