@@ -368,7 +368,7 @@ Module modMain
 
 			' Switches are matched by their first two characters, ignoring case, and the rest of
 			' the argument is the value; e.g. "/x120" gives x = 120. Unknown switches are ignored.
-			testfu = CmdLine(while_i).Substring(0, 2).ToLower
+			testfu = Left(CmdLine(while_i), 2).ToLower
 
 			If testfu = "/x" Then
 				ViewParams.x = ToIntNull(CmdLine(while_i).Substring(2), 0)
@@ -505,7 +505,7 @@ Module modMain
 		End Select
 	End Sub
 
-	Public Sub ColorByRegLedColOnOff(ByVal ColorCode As Integer, ByRef ColorOn As System.Drawing.Color, ByVal ColorOff As System.Drawing.Color)
+	Public Sub ColorByRegLedColOnOff(ByVal ColorCode As Integer, ByRef ColorOn As System.Drawing.Color, ByRef ColorOff As System.Drawing.Color)
 		ColorOff = Color.Black
 		Select Case ColorCode
 			Case 2
@@ -544,7 +544,7 @@ Module modMain
 
 			LineCnt = TGWString.TBlock.LineCount(AIFuAntw) + TGWString.TBlock.LineCount(AOFuAntw)
 			TGWString.ReplaceFirst(AIFuAntw, "EspAIFu ", "", True, False)
-			TGWString.ReplaceFirst(AIFuAntw, "EspAOFu ", "", True, False)
+			TGWString.ReplaceFirst(AOFuAntw, "EspAOFu ", "", True, False)
 			If ToIntNull(TGWString.Copy2Delim(AIFuAntw, "="), -1) = 1 Then
 				AIFirst = True
 			ElseIf Not ToIntNull(TGWString.Copy2Delim(AOFuAntw, "="), -1) = 1 Then
@@ -706,6 +706,7 @@ Module modMain
 			Dim g As Graphics
 			g = Graphics.FromImage(bmp)
 			g.Clear(BackCol)
+			g.Dispose()
 
 		End Sub
 
@@ -1433,7 +1434,7 @@ L0: 	Return RetValue
 			Dim zl As Integer
 			picDisplay.ForeColor = Color.Black
 			For zl = 0 To 15
-				Call PrintTextLine(zl * PicHeight / 16, PanelText(zl + 1))
+				Call PrintTextLine(zl, PanelText(zl + 1))
 			Next
 		End Sub
 
@@ -1837,7 +1838,7 @@ L0: 	Return RetValue
 					dev = dev + 1
 					ReDim Preserve COM3Devs(dev)
 					COM3Devs(dev) = New TCOM3Device
-					COM3Devs(dev) = COM3SetDevData(CInt(x), SubTypen(j), j) '          nur 30:
+					COM3Devs(dev) = COM3SetDevData(CInt(Val(x)), SubTypen(j), j) '          nur 30:
 				End If
 			Next
 			CountDevs = dev + 1
