@@ -70,6 +70,7 @@ Public Module ELAN_HRSrv
             Cmd = Kenn + ";" + Cmd
             If Not WinREGSrv.ELANDialog(Cmd, Antwort, ESrvDlgOptions.OK_NoMsg) Then
                 Fehler = Fehler & Cmd & ":  " & Antwort & vbCrLf
+                Fehlerliste.Add(Cmd & ":  " & Antwort)
             End If
         Next
         Return Fehler.Length = 0
@@ -137,7 +138,7 @@ Public Module ELAN_HRSrv
             If k > Liste.Count - 1 Then
                 ForEach = False
             Else
-                RegLCmd = IIf(Kenn = "", "", Kenn & ";") + Liste.Item(k)
+                RegLCmd = IIf(Kenn = "" OrElse Not WithKennung, "", Kenn & ";") + Liste.Item(k)
                 ForEach = True
             End If
         End Function
@@ -286,7 +287,7 @@ Public Module ELAN_HRSrv
             If IsHRServer2() Then
                 Return theSrv.CGetDefaultConnection
             Else
-                Dim HRConnections As HRSupport.TConnections
+                Dim HRConnections As HRSupport.TConnections = Nothing
                 '2.9.11 restr Try
                 ConnGetStd = ""
                 Try
@@ -299,6 +300,10 @@ Public Module ELAN_HRSrv
                     HRConnections = Nothing
                 Catch ex As Exception
                     ConnGetStd = ""
+                    Try
+                        If HRConnections IsNot Nothing Then HRConnections.CloseIt()
+                    Catch
+                    End Try
                 End Try
             End If
         End Function
@@ -451,9 +456,11 @@ Public Module ELAN_HRSrv
         ''' Up to five attempts are made. Err.Number = 0 after CreateObject is taken as success.
         ''' </summary>
         Function CreateServerOld() As Boolean
+            On Error Resume Next
             Dim i As Integer
             For i = 1 To 5
                 'NEU 9.10.07
+                Err.Clear()
                 theSrv = CreateObject("HRServer.ELANComm")
                 DLLinUse = False
                 If Err.Number = 0 Then
@@ -481,6 +488,7 @@ Public Module ELAN_HRSrv
             IsHRServer2_Intern = True
             Dim i As Integer
             For i = 1 To 5
+                Err.Clear()
                 theSrv = CreateObject("HRServer2")
                 If Err.Number = 0 Then
                     Return True
@@ -521,7 +529,7 @@ Public Module ELAN_HRSrv
                 Return False
             End If
             ' The standard channel is reused when it already points to ConnName. An open channel
-            ' whose connection name reads back empty is closed first and reopened.
+            ' on another connection, or whose connection name reads back empty, is closed first.
             If KNr = UseStdChannel Then
                 If Channel > -1 Then
                     Dim name As String = ConnGetCurr()
@@ -529,6 +537,7 @@ Public Module ELAN_HRSrv
                         Me.ELANClose()
                     Else
                         If ConnName = name Then Return True
+                        Me.ELANClose()
                     End If
                 End If
             End If
@@ -788,7 +797,7 @@ L1:
                     r = theSrv.csendandreceive(KNr, SendStr)
                     Antwort = r.ToString.Trim
                     LogFile.WriteLine("ELANDialog_ErrNum Antwort da", False)
-                    LogFile.WriteLine("Zeit: " + CStr(Now.Subtract(s1).Milliseconds), False)
+                    LogFile.WriteLine("Zeit: " + CStr(CLng(Now.Subtract(s1).TotalMilliseconds)), False)
                 Catch ex
                 End Try
                 ' Reading CErrStatus is what returns the server status to OK after a dialog.
