@@ -113,7 +113,7 @@ Public Module GWString
                 End If
                 n = n + 1
             End While
-            ReplaceNumListMaxNdx = st - 1
+            ReplaceNumListMaxNdx = n - 1
         End Function
 
 
@@ -149,14 +149,13 @@ Public Module GWString
 
 
         Public Shared Function ResTxt2Array(TextResName As String) As String()
-            Dim values As Object = My.Resources.Resources.ResourceManager.GetString(TextResName).Trim
+            Dim values As Object = My.Resources.Resources.ResourceManager.GetString(TextResName)
             If values Is Nothing Then Return Nothing
-            Dim sNames As String = values.ToString
+            Dim sNames As String = values.ToString.Trim
             Dim sNamesArray As String() = sNames.Split(vbCrLf)
-            Dim tst As Object
 
-            For Each tst In sNamesArray
-                tst.Trim()
+            For n As Integer = 0 To sNamesArray.GetUpperBound(0)
+                sNamesArray(n) = sNamesArray(n).Trim()
             Next
             Return sNamesArray
         End Function
@@ -165,9 +164,9 @@ Public Module GWString
             ' Both lists are cleared and then filled in parallel from "first,second" lines.
             ' Lines with a blank first field are skipped, and a missing second field adds ""
             ' so both lists stay the same length.
-            Dim values As Object = My.Resources.Resources.ResourceManager.GetString(fn).Trim
+            Dim values As Object = My.Resources.Resources.ResourceManager.GetString(fn)
             If values Is Nothing Then Exit Sub
-            Dim sNames As String = values.ToString
+            Dim sNames As String = values.ToString.Trim
             Dim sNamesArray As String() = sNames.Split(vbCrLf)
             Spalte1.Clear()
             Spalte2.Clear()
@@ -198,7 +197,7 @@ Public Module GWString
                 sNameItem.Trim()
                 If sNameItem <> "" Then
                     Dim sNameItemArray As String() = sNameItem.Split(",")
-                    If sNameItemArray.Count > 1 Then
+                    If sNameItemArray.Count > If(IgnoreNumberCol, 2, 1) Then
                         If IgnoreNumberCol Then
                             Array1.Add(sNameItemArray(1).Trim())
                             Array2.Add(sNameItemArray(2).Trim())
@@ -715,7 +714,7 @@ Public Module GWString
                 If EndBrace = "" Then Return rein
                 If MustEndBrace Then
                     If rein.StartsWith(OpenBrace) And rein.EndsWith(EndBrace) Then
-                        Return rein.Substring(OpenBrace.Length, rein.Length - 2 * OpenBrace.Length)
+                        Return rein.Substring(OpenBrace.Length, rein.Length - OpenBrace.Length - EndBrace.Length)
                     Else
                         Return rein
                     End If
@@ -1019,8 +1018,9 @@ Public Module GWString
                 Dim begin As Integer
                 If Block.StartsWith(Suchmuster) Then Return 0
                 ' + 2 steps past the CR LF to the first character of the matching line.
-                begin = Block.IndexOf(vbNewLine & Suchmuster) + 2
-                Return begin
+                begin = Block.IndexOf(vbNewLine & Suchmuster)
+                If begin < 0 Then Return -1
+                Return begin + 2
             End Function
         End Class
 
@@ -1174,10 +1174,14 @@ Public Module GWString
                     Return AktuelleZeile.Substring(idx, AktuelleZeile.IndexOf(EndTag, idx) - idx)
                 End If
 
-                ' When the end tag is on a later line, only the next non-empty text run
-                ' between tags is returned.
-                txt = TagGetText(text)
-                Return txt
+                ' When the end tag is on a later line, the text after the start tag and the
+                ' trimmed lines that follow are joined up to the end tag.
+                txt = AktuelleZeile.Substring(idx)
+                While txt.IndexOf(EndTag) < 0
+                    AktuelleZeile = text.ReadLine.Trim
+                    txt &= AktuelleZeile
+                End While
+                Return txt.Substring(0, txt.IndexOf(EndTag))
 
             End Function
 
@@ -1339,14 +1343,14 @@ Public Module GWString
         Public Class HTML
 
             Public Shared Function XMLCtrlChar(rein As String) As String
-                ' The five entities are decoded first, so text that is already escaped comes
-                ' out escaped exactly once: "&amp;" stays "&amp;" and does not become
-                ' "&amp;amp;".
-                ReplaceFirst(rein, "&amp;", "&", True)
+                ' The five entities are decoded first, "&amp;" last, so text that is already
+                ' escaped comes out escaped exactly once: "&amp;" stays "&amp;" and does not
+                ' become "&amp;amp;", and "&amp;lt;" stays "&amp;lt;".
                 ReplaceFirst(rein, "&lt;", "<", True)
                 ReplaceFirst(rein, "&gt;", ">", True)
                 ReplaceFirst(rein, "&quot;", """", True)
                 ReplaceFirst(rein, "&apos;", "'", True)
+                ReplaceFirst(rein, "&amp;", "&", True)
 
                 ' "&" has to be encoded before the other four characters, or the "&" inside
                 ' the new "&lt;", "&gt;" and so on would be encoded a second time.
@@ -1496,7 +1500,7 @@ Public Module GWString
                 Dim tosen As String()
                 TokenString = TokenString.Trim
                 If TokenString = "" Then Return False
-                Trim(TokenString, delim)
+                TokenString = Trim(TokenString, delim)
                 tosen = Split(TokenString, delim)
                 ' Tokens must match Muster as a whole, case-sensitive.
                 Return tosen.Contains(Muster)
@@ -1543,7 +1547,7 @@ Public Module GWString
                     Return True
                 End If
                 pos = Block.IndexOf(Delim & Wert)
-                If pos >= 0 Then
+                If pos >= 0 AndAlso Block.EndsWith(Delim & Wert) Then
                     ' This branch cuts the value and its delimiter from the right end: ("a;b",
                     ' "b") gives "a".
                     Block = TMod.CutRight(Block, (Wert & Delim).Length)
@@ -1645,6 +1649,7 @@ Public Module GWString
             Public Shared Sub SplitNameExt(fnFullPath As String, ByRef fnOhneExt As String, ByRef ext As String)
                 Dim idx As Long
                 idx = SearchFromRight(fnFullPath, ".")
+                If idx < SearchFromRight(fnFullPath, "\") Then idx = -1
 
                 If idx < 0 Then
                     fnOhneExt = fnFullPath
