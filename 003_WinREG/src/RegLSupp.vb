@@ -323,13 +323,13 @@ Friend Module RegLSupp
                 Case "reg-da", "reg=da"
                     Return ETypeCodes.Reg_DA
                 Case "reg-dp", "reg=dp"
-                    If LCase(Left(TypeString, 7)) = "reg-dpa" Then
+                    If LCase(Left(TypeString, 7)) = "reg-dpa" Or LCase(Left(TypeString, 7)) = "reg=dpa" Then
                         Return ETypeCodes.Reg_DPA
                     Else
                         Return ETypeCodes.Reg_DP
                     End If
                 Case "reg-dm", "reg=dm"
-                    If LCase(Left(TypeString, 7)) = "reg-dma" Then
+                    If LCase(Left(TypeString, 7)) = "reg-dma" Or LCase(Left(TypeString, 7)) = "reg=dma" Then
                         Return ETypeCodes.Reg_DMA
                     Else
                         Return ETypeCodes.Reg_DM
