@@ -25,12 +25,12 @@ Public Class TGWBytes
 
         ' Ergebnis Pdf
         Dim ErgebnisPdf As Byte()
-        ReDim ErgebnisPdf(PDFTxt.Count + EinfügeTxt.Count + 1)
+        ReDim ErgebnisPdf(PDFTxt.Count + EinfügeTxt.Count - 1)
 
         ' Einfügen in der Mitte
         Array.Copy(PDFTxt, 0, ErgebnisPdf, 0, Position)
         Array.Copy(EinfügeTxt, 0, ErgebnisPdf, Position, EinfügeTxt.Count)
-        Array.Copy(PDFTxt, Position, ErgebnisPdf, Position + EinfügeTxt.Count, PDFTxt.Count - Position - 1)
+        Array.Copy(PDFTxt, Position, ErgebnisPdf, Position + EinfügeTxt.Count, PDFTxt.Count - Position)
         Return ErgebnisPdf
 
     End Function
