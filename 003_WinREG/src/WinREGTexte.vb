@@ -750,10 +750,9 @@ Module WinREGTexte
                 Return "Entrées"
 
             Case "id_eingang_krz"
-                ' "EL" has no trailing space, unlike the German and English prefixes, so a number
-                ' appended directly follows without a gap. "A" below behaves the same, while "R "
-                ' keeps its space.
-                Return "EL"
+                ' "EL " has a trailing space, like the German and English prefixes, so a number
+                ' appended directly follows after a gap. "A " and "R " below behave the same.
+                Return "EL "
 
             Case "id_ausgaenge"
                 Return "Relais"
@@ -765,7 +764,7 @@ Module WinREGTexte
                 Return "Voies analogiques"
 
             Case "id_ioana_krz"
-                Return "A"
+                Return "A "
 
             Case "id_leds"
                 Return "LED virtuelles"
