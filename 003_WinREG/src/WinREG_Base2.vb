@@ -15,7 +15,7 @@ Module WinREG_Base2
         ' Unlike the other limits, this one accepts -1 as its lowest value.
         Reg.WritePathCU("software\a-fendevex\WinREGServer\Misc", "Terminate_s", FitInterval(Val(GetSetting("HRServer", "Misc", "Terminate_s", "300")), -1, 3000, 300)) 'Wartezeit im Modem Standby, egal ob 
         Reg.WritePathCU("software\a-fendevex\WinREGServer\Misc", "Language", GetSetting("HRServer", "Misc", "Language", "eng"))
-        Reg.WritePathCU("software\a-fendevex\WinREGServer\Misc", "SearchServer_s", FitInterval(Val(GetSetting("HRServer", "Misc", "SearchServer_s", "2")), 2, 1, 15))
+        Reg.WritePathCU("software\a-fendevex\WinREGServer\Misc", "SearchServer_s", FitInterval(Val(GetSetting("HRServer", "Misc", "SearchServer_s", "2")), 1, 15, 2))
         Reg.WritePathCU("software\a-fendevex\WinREGServer\Misc", "ContactPQ", GetSetting("HRServer", "Misc", "ContactPQ", "0"))
         Reg.WritePathCU("software\a-fendevex\WinREGServer\Misc", "CommLog", GetSetting("HRServer", "Misc", "CommLog", "0"))
         Reg.WritePathCU("software\a-fendevex\WinREGServer\Misc", "ConnectionsPublic", GetSetting("HRServer", "Misc", "ConnectionsPublic", "0"))
