@@ -280,7 +280,7 @@ Public Class frmInput
                 Exit Sub
             End If
         End If
-        If InputNumber_ Then
+        If InputNumber_ AndAlso edtInput.Text.Trim <> "" Then
             ' Checked with IsNumeric only. The caller still receives the text, not a number.
             If Not IsNumeric(edtInput.Text) Then
                 DoMsgWarn("Err_MustBeNumeric", "", True, False)
