@@ -221,6 +221,7 @@ Public Class frmMain
         For i = 0 To ButtonMaxNdx
             ' Tooltip key id_cc_tooltipN belongs to butLaunchNN. Both run from 0 to ButtonMaxNdx,
             ' so a new tile needs a new key as well.
+            If TT(i) IsNot Nothing Then TT(i).Dispose()
             TT(i) = New ToolTip
             TT(i).SetToolTip(panMain.Controls("butLaunch" & Format(CInt(i), "00")), GWLanguage.GWResString("id_cc_tooltip" & i))
         Next
@@ -239,23 +240,25 @@ Public Class frmMain
 
     Private Sub frmMain_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         MDown = True
+        ClickPos = New Point(System.Windows.Forms.Cursor.Position.X - Me.Location.X, System.Windows.Forms.Cursor.Position.Y - Me.Location.Y)
     End Sub
 
     Private Sub frmMain_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         If MDown Then
             MDown = False
-            Me.Location = System.Windows.Forms.Cursor.Position
+            Me.Location = New Point(System.Windows.Forms.Cursor.Position.X - ClickPos.X, System.Windows.Forms.Cursor.Position.Y - ClickPos.Y)
         End If
     End Sub
 
     Private Sub MenuStrip1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MenuStrip1.MouseDown
         MDown = True
+        ClickPos = New Point(System.Windows.Forms.Cursor.Position.X - Me.Location.X, System.Windows.Forms.Cursor.Position.Y - Me.Location.Y)
     End Sub
 
     Private Sub MenuStrip1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MenuStrip1.MouseUp
         If MDown Then
             MDown = False
-            Me.Location = System.Windows.Forms.Cursor.Position
+            Me.Location = New Point(System.Windows.Forms.Cursor.Position.X - ClickPos.X, System.Windows.Forms.Cursor.Position.Y - ClickPos.Y)
         End If
     End Sub
 
@@ -303,7 +306,7 @@ Public Class frmMain
 
         'Resize buttons and commandbuttons
         For Each ctl In panMain.Controls
-            If ctl.name.Substring(1, 3).ToLower = "fraTest1" Then
+            If ctl.name.ToLower = "fratest1" Then
             ElseIf ctl.width > 1.5 * ctl.height Then
                 ctl.size = New Size(CInt(2 * bsize * 1.1), bsize)
             Else
@@ -579,14 +582,18 @@ Public Class frmMain
 
 
         ' Backup copies the live file to the chosen file. Restore overwrites the live file with
-        ' the chosen one. No exception from FileCopy is caught here.
-        If Sichern Then
-            If Not Opn.OpenCreateDlg(fn, Ext, False) Then Exit Sub
-            FileCopy(CmmConn, fn)
-        Else
-            If Not Opn.OpenDialog(fn, Ext) Then Exit Sub
-            FileCopy(fn, CmmConn)
-        End If
+        ' the chosen one. A failing FileCopy is reported to the user.
+        Try
+            If Sichern Then
+                If Not Opn.OpenCreateDlg(fn, Ext, False) Then Exit Sub
+                FileCopy(CmmConn, fn)
+            Else
+                If Not Opn.OpenDialog(fn, Ext) Then Exit Sub
+                FileCopy(fn, CmmConn)
+            End If
+        Catch ex As Exception
+            GWLanguage.IntMsgBoxText(ex.Message, "", -1, "")
+        End Try
 
 
     End Sub
