@@ -161,8 +161,8 @@ Public Class frmSetupCC
     End Sub
 
     ''' <summary>
-    ''' Text that is not a number reads as 0 and becomes 50, and "300" becomes 150. Setting Value
-    ''' raises ValueChanged, which writes the clamped number back into the box.
+    ''' Text that is not a number reads as 0 and becomes 50, and "300" becomes 150. The clamped
+    ''' number is set on the slider and written back into the box.
     ''' </summary>
     Private Sub edtPicSize_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles edtPicSize.LostFocus
         Dim I As Integer
@@ -171,6 +171,7 @@ Public Class frmSetupCC
 
         I = CInt(FitInterval(I, 50, BUTTON_MAXSIZE))
         sldPicSize.Value = I
+        edtPicSize.Text = I
     End Sub
 
     Private Sub butBackCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butBackCol.Click
