@@ -167,7 +167,7 @@ Public Module modGWToolsDiv
 
     ''' <summary>
     ''' Returns 0 for monat outside 1..12. February has 29 days when jahr is divisible by 4,
-    ''' except years divisible by 100 but not by 1000; so 1996 gives 29, 1900 gives 28 and 2000
+    ''' except years divisible by 100 but not by 400; so 1996 gives 29, 1900 gives 28 and 2000
     ''' gives 29.
     ''' </summary>
     Public Function DateMonatsTage(ByVal monat As Int32, ByVal jahr As Int32) As Int32
@@ -180,7 +180,7 @@ Public Module modGWToolsDiv
             Case 2
                 If jahr Mod 4 = 0 Then
                     If jahr Mod 100 = 0 Then
-                        If jahr Mod 1000 = 0 Then
+                        If jahr Mod 400 = 0 Then
                             tage = 29
                         Else
                             tage = 28
@@ -389,9 +389,9 @@ Public Module modGWToolsDiv
     Private Function ToBoolFromText(ByVal rein As String, Optional ByVal RetValWhenZero As Boolean = False) As Boolean
         rein = GWString.TGWString.TMod.Trim(rein.ToLower)
         Select Case rein
-            ' Text in this list, including "-1", returns RetValWhenZero; any other text
+            ' Text in this list returns RetValWhenZero; any other text
             ' returns its negation, so "yes" gives True with the default.
-            Case "", "0", "-1", "no", "nein", "false", "'false'", "falsch"
+            Case "", "0", "no", "nein", "false", "'false'", "falsch"
                 Return RetValWhenZero
             Case Else
                 Return Not RetValWhenZero
@@ -996,7 +996,7 @@ Public Module modGWToolsDiv
                         fread.Position = pos
                         temporaer = fread.ReadByte
                     Loop While temporaer <> 10 And temporaer <> 13 And pos > 0
-                    If pos = 0 Then
+                    If pos = 0 And temporaer <> 10 And temporaer <> 13 Then
                     Else
                         pos = pos + 1
                     End If
@@ -1391,7 +1391,7 @@ Public Module modGWToolsDiv
                     Else
                         ' Keys are stored as group & "|||" & key and are case-sensitive. A
                         ' value line before the first [group] aborts the load.
-                        Speicher.Add(FormatKey(grp, GWString.TGWString.Copy2Delim(input, "=")), GWString.TGWString.CopyFromDelim(input, "="))
+                        If Not Speicher.ContainsKey(FormatKey(grp, GWString.TGWString.Copy2Delim(input, "="))) Then Speicher.Add(FormatKey(grp, GWString.TGWString.Copy2Delim(input, "=")), GWString.TGWString.CopyFromDelim(input, "="))
                     End If
                 End If
             End While
@@ -1474,7 +1474,7 @@ Public Module modGWToolsDiv
             Dim rec As KeyValuePair(Of String, String)
             Group2String = ""
             For Each rec In Speicher
-                If rec.Key.StartsWith(GroupName) Then
+                If rec.Key.StartsWith(GroupName & DictDelim) Then
                     ' Substring skips group name and delimiter: for "Haupt|||Key" that is 5 +
                     ' 3 = 8 characters, leaving "Key", so the line is "Key=Demo1.GW" plus CR
                     ' LF.
@@ -1486,7 +1486,7 @@ Public Module modGWToolsDiv
             Dim rec As KeyValuePair(Of String, String)
             Coll.Clear()
             For Each rec In Speicher
-                If rec.Key.StartsWith(GroupName) Then
+                If rec.Key.StartsWith(GroupName & DictDelim) Then
                     Coll.Add(rec.Key.Substring(GroupName.Length + DictDelim.Length) & "=" & rec.Value & vbCrLf)
                 End If
             Next
@@ -1522,7 +1522,7 @@ Public Module modGWToolsDiv
                 testline = testline.Trim
                 If GWString.TGWString.Contains(testline, KeyName, False) Then Return GWString.TGWString.CopyFromDelim(testline, "=")
             Next
-            Return ""
+            Return Init
         End Function
         Public Shared Function GetValueBlkFromSection(ByVal Block As String, ByVal Suchmuster As String, Optional ByVal Init As String = "") As Object
             'Block mit allen Values abliefern, die Suchmuster enthalten
