@@ -13,14 +13,14 @@ Public Module modGWToolsSystem2
     Private Function SMTPMailDoIt(ByVal HostData As TGWHostData, ByVal MailObj As MailMessage, Optional ByVal ShowMsg As Boolean = False, Optional ByRef ErrMsg2Append As String = "") As Boolean
         GWString.LogFile.WriteLine("SMTP-Prozess: Client erzeugen.", False)
         Try
-            Dim SmtpMail As SmtpClient
-            SmtpMail = New SmtpClient(HostData.Host, HostData.Port) 'Servername und Port(25=Standard) in der Konstruktor Methode bennen
+            Using SmtpMail As New SmtpClient(HostData.Host, HostData.Port) 'Servername und Port(25=Standard) in der Konstruktor Methode bennen
 
-            With SmtpMail
-                .Credentials = New System.Net.NetworkCredential(HostData.User, HostData.PW) 'Login: Mailsaccount und Passwort
-                .EnableSsl = HostData.UseSSL 'Optional falls TLS oder SSL benötigt wird
-                .Send(MailObj) 'Mail versenden
-            End With
+                With SmtpMail
+                    .Credentials = New System.Net.NetworkCredential(HostData.User, HostData.PW) 'Login: Mailsaccount und Passwort
+                    .EnableSsl = HostData.UseSSL 'Optional falls TLS oder SSL benötigt wird
+                    .Send(MailObj) 'Mail versenden
+                End With
+            End Using
         Catch ex As Exception
             DoMsg(ex.Message, Sprache.GetString("Err_SMTPMail"), MessageBoxButtons.OK, MessageBoxIcon.None, ShowMsg, True)
             ' The appended message names only the first To address, even when the mail has several
@@ -46,32 +46,35 @@ Public Module modGWToolsSystem2
         Try
             ' Recipients are separated by semicolons.
             Dim sub_adressen As String() = GWString.TGWString.TArray.GWSplit(EmpfListDelim, ";", True, False)
-            Dim sub_Mailmessage As New MailMessage()
+            Using sub_Mailmessage As New MailMessage()
 
-            With sub_Mailmessage
-                .From = New MailAddress(MailAbsender) 'Absenderaddresse hinzugügen
-                DelimList2MailAdrColl(.To, sub_adressen)
-                .Subject = Betreff 'Betreff belegen
-                .Body = Mailtext 'Mailtext belegen
-                ' The Attachment constructor opens the file, so a missing file throws here and the
-                ' function returns False.
-                If AttachedFile <> "" Then _
-                    .Attachments.Add(New Attachment(AttachedFile)) 'Optional wenn Attachment gewünscht.
-            End With
+                With sub_Mailmessage
+                    .From = New MailAddress(MailAbsender) 'Absenderaddresse hinzugügen
+                    DelimList2MailAdrColl(.To, sub_adressen)
+                    If EmpfCC <> "" Then DelimList2MailAdrColl(.CC, GWString.TGWString.TArray.GWSplit(EmpfCC, ";", True, False))
+                    If EmpfBCC <> "" Then DelimList2MailAdrColl(.Bcc, GWString.TGWString.TArray.GWSplit(EmpfBCC, ";", True, False))
+                    .Subject = Betreff 'Betreff belegen
+                    .Body = Mailtext 'Mailtext belegen
+                    ' The Attachment constructor opens the file, so a missing file throws here
+                    ' and the function returns False.
+                    If AttachedFile <> "" Then _
+                        .Attachments.Add(New Attachment(AttachedFile)) 'Optional wenn Attachment gewünscht.
+                End With
 
-            Dim SMTPData As New TGWHostData
-            With SMTPData
-                .Host = SMTPHost
-                .User = SMTPUser
-                .PW = SMTPPW
-                .Port = SMTPPort
-                .UseSSL = SMTPUseSSL
-            End With
+                Dim SMTPData As New TGWHostData
+                With SMTPData
+                    .Host = SMTPHost
+                    .User = SMTPUser
+                    .PW = SMTPPW
+                    .Port = SMTPPort
+                    .UseSSL = SMTPUseSSL
+                End With
 
-            GWString.LogFile.WriteLine("SMTP Mail: Daten belegt, Prozess starten.", False)
-            ' Returns False on any failure before or during sending; errors are only logged, not
-            ' collected for the caller.
-            Return SMTPMailDoIt(SMTPData, sub_Mailmessage, ShowMsg)
+                GWString.LogFile.WriteLine("SMTP Mail: Daten belegt, Prozess starten.", False)
+                ' Returns False on any failure before or during sending; errors are only logged, not
+                ' collected for the caller.
+                Return SMTPMailDoIt(SMTPData, sub_Mailmessage, ShowMsg)
+            End Using
         Catch ex As Exception
             GWString.LogFile.WriteLine("Fehler in SMTPMail: " & ex.Message, False)
             Return False
@@ -83,22 +86,25 @@ Public Module modGWToolsSystem2
         GWString.LogFile.WriteLine("Start SMTP Mail.", False)
         Try
             Dim sub_adressen As String() = GWString.TGWString.TArray.GWSplit(EmpfListDelim, ";", True, False)
-            Dim sub_Mailmessage As New MailMessage()
+            Using sub_Mailmessage As New MailMessage()
 
-            With sub_Mailmessage
-                ' AbsenderKlarname is the display name shown beside AbsenderAdresse.
-                .From = New MailAddress(HostData.AbsenderAdresse, HostData.AbsenderKlarname) 'Absenderaddresse hinzugügen
-                If Not HostData.AbsenderKlarname = "" Then _
-                    .Sender = New MailAddress(HostData.AbsenderKlarname)
-                DelimList2MailAdrColl(.To, sub_adressen)
-                .Subject = Betreff 'Betreff belegen
-                .Body = Mailtext 'Mailtext belegen
-                If Not AttachedFile = "" Then _
-                    .Attachments.Add(New Attachment(AttachedFile)) 'Optional wenn Attachment gewünscht.
-            End With
+                With sub_Mailmessage
+                    ' AbsenderKlarname is the display name shown beside AbsenderAdresse.
+                    .From = New MailAddress(HostData.AbsenderAdresse, HostData.AbsenderKlarname) 'Absenderaddresse hinzugügen
+                    If Not HostData.AbsenderKlarname = "" Then _
+                        .Sender = New MailAddress(HostData.AbsenderAdresse, HostData.AbsenderKlarname)
+                    DelimList2MailAdrColl(.To, sub_adressen)
+                    If EmpfCC <> "" Then DelimList2MailAdrColl(.CC, GWString.TGWString.TArray.GWSplit(EmpfCC, ";", True, False))
+                    If EmpfBCC <> "" Then DelimList2MailAdrColl(.Bcc, GWString.TGWString.TArray.GWSplit(EmpfBCC, ";", True, False))
+                    .Subject = Betreff 'Betreff belegen
+                    .Body = Mailtext 'Mailtext belegen
+                    If Not AttachedFile = "" Then _
+                        .Attachments.Add(New Attachment(AttachedFile)) 'Optional wenn Attachment gewünscht.
+                End With
 
-            GWString.LogFile.WriteLine("SMTP Mail: Daten belegt, Prozess starten.", False)
-            Return SMTPMailDoIt(HostData, sub_Mailmessage, ShowMsg)
+                GWString.LogFile.WriteLine("SMTP Mail: Daten belegt, Prozess starten.", False)
+                Return SMTPMailDoIt(HostData, sub_Mailmessage, ShowMsg)
+            End Using
         Catch ex As Exception
             GWString.LogFile.WriteLine("Fehler in SMTPMail: " & ex.Message, False)
             Return False
@@ -122,19 +128,20 @@ Public Module modGWToolsSystem2
         ' dialog is shown.
         Try
             Dim sub_adressen As String() = GWString.TGWString.TArray.GWSplit(EmpfListDelim, ";", True, False)
-            Dim sub_Mailmessage As New MailMessage()
+            Using sub_Mailmessage As New MailMessage()
 
-            With sub_Mailmessage
-                .From = New MailAddress(SMTPHostData.AbsenderAdresse, SMTPHostData.AbsenderKlarname) 'Absenderaddresse hinzugügen
-                DelimList2MailAdrColl(.To, sub_adressen)
-                .Subject = Betreff
-                .Body = Mailtext
-                If AttachedFile <> "" Then _
-                    .Attachments.Add(New Attachment(AttachedFile)) 'Optional wenn Attachment gewünscht.
-            End With
+                With sub_Mailmessage
+                    .From = New MailAddress(SMTPHostData.AbsenderAdresse, SMTPHostData.AbsenderKlarname) 'Absenderaddresse hinzugügen
+                    DelimList2MailAdrColl(.To, sub_adressen)
+                    .Subject = Betreff
+                    .Body = Mailtext
+                    If AttachedFile <> "" Then _
+                        .Attachments.Add(New Attachment(AttachedFile)) 'Optional wenn Attachment gewünscht.
+                End With
 
-            ' The send result is ignored; the error text is already in ErrMsg2Append.
-            SMTPMailDoIt(SMTPHostData, sub_Mailmessage, , ErrMsg2Append)
+                ' The send result is ignored; the error text is already in ErrMsg2Append.
+                SMTPMailDoIt(SMTPHostData, sub_Mailmessage, , ErrMsg2Append)
+            End Using
         Catch ex As Exception
             ErrMsg2Append += "Fehler beim Anlegen der Mailadresse " & EmpfListDelim & vbCrLf & ex.Message & vbCrLf
         End Try
@@ -159,6 +166,9 @@ Public Module modGWToolsSystem2
                     .Body = Mailtext
                     If Not AttachedFile = "" Then
                         ' Without this Clear, each pass would add another copy of the file.
+                        For Each sub_Att As Attachment In .Attachments
+                            sub_Att.Dispose()
+                        Next
                         .Attachments.Clear()
                         .Attachments.Add(New Attachment(AttachedFile)) 'Optional wenn Attachment gewünscht.
                     End If
@@ -170,6 +180,7 @@ Public Module modGWToolsSystem2
                 ErrMsg2Append += "Fehler beim Anlegen der Mailadresse " & sub_ & vbCrLf & ex.Message & vbCrLf
             End Try
         Next
+        sub_Mailmessage.Dispose()
         Return True
     End Function
 
