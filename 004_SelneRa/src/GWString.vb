@@ -123,18 +123,18 @@ EX:
         End Function
 
         ''' <summary>
-        ''' Split at CR only, so in a CR LF resource every line after the first starts with LF.
+        ''' Split at CR only; the LF that then starts every line after the first is trimmed off.
         ''' </summary>
         Public Shared Function ResTxt2Array(TextResName As String) As String()
             ' lädt eine der Textressourcen und liefert einen string() zurück. Trennung zeile für zeile
             ' von einem Feld in allen Feldnamen und Werten
             Dim restxt As Object
-            restxt = My.Resources.ResourceManager.GetString(TextResName).Trim
+            restxt = My.Resources.ResourceManager.GetString(TextResName)
 
             If restxt Is Nothing Then Return Nothing
-            Dim Lines As String() = restxt.ToString.Split(vbCr)
-            For Each x As Object In Lines
-                x.Trim()
+            Dim Lines As String() = restxt.ToString.Trim.Split(vbCr)
+            For i As Integer = 0 To Lines.GetUpperBound(0)
+                Lines(i) = Lines(i).Trim()
             Next
             Return Lines
         End Function
@@ -148,10 +148,10 @@ EX:
             ' erwartet werden Wertepaare
             '<Spaltenname>,<Spaltenwert>
 
-            Dim x As Object = My.Resources.ResourceManager.GetString(fn).Trim
+            Dim x As Object = My.Resources.ResourceManager.GetString(fn)
 
             If x Is Nothing Then Exit Sub
-            Dim LoL As String() = x.ToString.Split(vbCr)
+            Dim LoL As String() = x.ToString.Trim.Split(vbCr)
             'Trim() hat noch ein Problem, deshalb:
             Dim zeile() As String
             Spalte1.Clear()
@@ -650,7 +650,12 @@ EX:
             End If
 
             ' erster Teil in der ersten Zeile
-            erg = TagGetText(text, "<", ">")
+            erg = AktuelleZeile.Substring(AgTagPos)
+            While erg.IndexOf(EndTag) < 0
+                AktuelleZeile = text.ReadLine().Trim
+                erg &= AktuelleZeile
+            End While
+            erg = erg.Substring(0, erg.IndexOf(EndTag))
             Return erg
         End Function
 
@@ -819,6 +824,7 @@ EX:
         ''' <summary>
         ''' Entities are decoded first and then everything is encoded again, so already escaped
         ''' input is not escaped twice. Example: "a&amp;lt;b" and "a&lt;b" both give "a&amp;lt;b".
+        ''' "&amp;amp;" is decoded last, so an escaped entity such as "&amp;amp;lt;" stays as it is.
         ''' </summary>
         Public Shared Function XMLCtrlChar(ByVal rein As String) As String
             ' ersetzt die XML-Steuerzeichen beim Auslesen aus einem Tag
@@ -827,11 +833,11 @@ EX:
 
             ' Bidirektional machen
             ' von xml-string -> normal
-            ReplaceFirst(rein, "&amp;", "&", True) ' eingesetzt statt &
             ReplaceFirst(rein, "&lt;", "<", True) ' dargestellt statt <
             ReplaceFirst(rein, "&gt;", ">", True) ' dargestellt statt >
             ReplaceFirst(rein, "&quot;", Chr(34), True) ' dargestellt statt Anführungszeichen
             ReplaceFirst(rein, "&apos;", "'", True) ' dargestellt statt einfachen Anführungszeichen
+            ReplaceFirst(rein, "&amp;", "&", True) ' eingesetzt statt &
 
             ' von normal -> xml-string
             ReplaceFirst(rein, "&", "&amp;", True) ' eingesetzt statt &
@@ -1030,7 +1036,7 @@ EX:
 
             TokenString = TokenString.Trim()
             If TokenString = "" Then Return False
-            TokensTrim(TokenString, delim) ' muss nicht extra getrimmt werden
+            TokenString = TokensTrim(TokenString, delim) ' muss nicht extra getrimmt werden
             Return Split(TokenString, delim).Contains(Muster)
         End Function
 
@@ -1865,7 +1871,7 @@ L0:
             For Each FileInf In CDir.GetFiles(Suchmuster) ' Suchdauer einschätzen
                 sp = FileInf.Name
                 If Not (ShowExtension) Then TGWFileSupp.FNKillExtension(sp)
-                If (IgnoreTmpFiles) AndAlso (sp.IndexOf("~") < 0) Then Gefundene.Add(sp)
+                If (Not IgnoreTmpFiles) OrElse (sp.IndexOf("~") < 0) Then Gefundene.Add(sp)
             Next
             Return Gefundene ' Rückgabe
 
