@@ -1251,7 +1251,10 @@ Module modGWToolsDiv
         Public Shared Function Image2Box(ByRef pb As System.Windows.Forms.PictureBox, ByVal fn As String, Optional ByVal ShowMsg As Boolean = False) As Boolean
             ' pb.Image is passed ByRef, so VB writes the result back to the property, and a failed
             ' load clears the box.
-            Return LoadImage(pb.Image, fn, ShowMsg)
+            Dim alt As Image = pb.Image
+            Dim ok As Boolean = LoadImage(pb.Image, fn, ShowMsg)
+            If alt IsNot Nothing Then alt.Dispose()
+            Return ok
         End Function
 
     End Class
@@ -1284,27 +1287,30 @@ Module modGWToolsDiv
             ' Earlier content is cleared before reading, so a failed Open leaves a partly filled
             ' store.
             Speicher.Clear()
-            While Not f.EndOfStream
-                ze = f.ReadLine.Trim()
-                If ze <> "" Then
-                    If IsGroupTitle(ze) Then
-                        group = TGWString.DelBraces(ze, "[", True)
-                    Else
-                        ' A key line before the first group title stops the load.
-                        If group = "" Then
-                            If ShowMsg Then
-                                DoMsgWarn("No Group found." & vbCrLf & fn, "Error at ini-File.", True)
+            Try
+                While Not f.EndOfStream
+                    ze = f.ReadLine.Trim()
+                    If ze <> "" Then
+                        If IsGroupTitle(ze) Then
+                            group = TGWString.DelBraces(ze, "[", True)
+                        Else
+                            ' A key line before the first group title stops the load.
+                            If group = "" Then
+                                If ShowMsg Then
+                                    DoMsgWarn("No Group found." & vbCrLf & fn, "Error at ini-File.", True)
+                                End If
+                                f.Close()
+                                Return False
                             End If
-                            f.Close()
-                            Return False
+                            ' Dictionary.Add raises ArgumentException on a duplicate group/key pair;
+                            ' keys compare case-sensitively.
+                            Speicher.Add(FormatKey(group, TGWString.Copy2Delim(ze, "=")), TGWString.CopyFromDelim(ze, "="))
                         End If
-                        ' Dictionary.Add raises ArgumentException on a duplicate group/key pair;
-                        ' keys compare case-sensitively.
-                        Speicher.Add(FormatKey(group, TGWString.Copy2Delim(ze, "=")), TGWString.CopyFromDelim(ze, "="))
                     End If
-                End If
-            End While
-            f.Close()
+                End While
+            Finally
+                f.Close()
+            End Try
             Return True
         End Function
 
@@ -1396,7 +1402,7 @@ Module modGWToolsDiv
         Public Function Group2String(ByVal GroupName As String) As String
             Dim Ret As String = ""
             For Each itm As KeyValuePair(Of String, String) In Speicher
-                If itm.Key.StartsWith(GroupName) Then
+                If itm.Key.StartsWith(GroupName & DictDelim) Then
                     Ret = Ret & itm.Key.Substring(GroupName.Length + DictDelim.Length) & "=" & itm.Value & vbCrLf
                 End If
             Next
@@ -1406,7 +1412,7 @@ Module modGWToolsDiv
         Public Function Group2Coll(ByVal GroupName As String, ByRef Coll As Collection) As Boolean
             Coll.Clear()
             For Each itm As KeyValuePair(Of String, String) In Speicher
-                If itm.Key.StartsWith(GroupName) Then
+                If itm.Key.StartsWith(GroupName & DictDelim) Then
                     Coll.Add(itm.Key.Substring(GroupName.Length + DictDelim.Length) & "=" & itm.Value & vbCrLf)
                 End If
             Next
@@ -1447,7 +1453,7 @@ Module modGWToolsDiv
                     Return TGWString.CopyFromDelim(eintrag, "=")
                 End If
             Next
-            Return ""
+            Return Init
         End Function
 
         Public Shared Function GetValueBlkFromSection(ByVal Block As String, ByVal Suchmuster As String, Optional ByVal Init As String = "")
