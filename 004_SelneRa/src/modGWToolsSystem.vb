@@ -77,10 +77,10 @@ Public Module modGWToolsSystem
     End Enum
 
     Private Declare Function SHGetSpecialFolderPath Lib "SHELL32.DLL" Alias "SHGetSpecialFolderPathA" _
-       (ByVal hWnd As Long, ByVal lpszPath As String, ByVal nFolder As Integer, ByVal fCreate As Boolean) As Boolean
+       (ByVal hWnd As IntPtr, ByVal lpszPath As String, ByVal nFolder As Integer, ByVal fCreate As Boolean) As Boolean
 
-    Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpszCommand As String, ByVal lpszReturnString As String, ByVal cchReturnLength As Long, ByVal hwndCallback As Long) As Long
-    Private Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Long) As Long
+    Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpszCommand As String, ByVal lpszReturnString As String, ByVal cchReturnLength As Integer, ByVal hwndCallback As IntPtr) As Integer
+    Private Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Integer) As Integer
 
 
     ''' <summary>
@@ -291,6 +291,7 @@ Public Module modGWToolsSystem
                 End If
             End If
             RegKey.SetValue(KeyName, newvalue)
+            RegKey.Close()
         End Sub
 
         ''' <summary>
@@ -308,6 +309,7 @@ Public Module modGWToolsSystem
                 ReadKey = DefaultVal
             Else
                 ReadKey = GWString.ToStringNull(RegKey.GetValue(KeyName, DefaultVal), "")
+                RegKey.Close()
             End If
         End Function
 
@@ -325,6 +327,7 @@ Public Module modGWToolsSystem
                 RegKey.DeleteValue(KeyName, False)
             Catch ex As Exception
             End Try
+            RegKey.Close()
         End Sub
 
         ''' <summary>
@@ -337,7 +340,9 @@ Public Module modGWToolsSystem
                 RegKey = Registry.CurrentUser.OpenSubKey(FullPath, False)
             End If
             If IsNothing(RegKey) Then Return Nothing
-            Return RegKey.GetSubKeyNames
+            Dim names As String() = RegKey.GetSubKeyNames
+            RegKey.Close()
+            Return names
         End Function
 
         ''' <summary>
@@ -380,9 +385,10 @@ Public Module modGWToolsSystem
             Dim left As Integer = ToIntNull(ReadCU(Section, FrmName & "X", "0"), 0)
             Dim top As Integer = ToIntNull(ReadCU(Section, FrmName & "Y", "0"), 0)
             ' The window is moved to (0,0) when the saved corner lies within 100 pixels of the
-            ' right or bottom edge of the combined screen area, or beyond it. Example: two
+            ' right or bottom edge of the combined screen area, or beyond it, or left of or above
+            ' that area. Example: two
             ' 1920x1080 screens side by side give 3840x1080, so X 3800 exceeds 3740 and is reset.
-            If left > thebounds.Width - 100 Or top > thebounds.Height - 100 Then
+            If left > thebounds.Right - 100 Or top > thebounds.Bottom - 100 Or left < thebounds.Left Or top < thebounds.Top Then
                 frm.Location = New Point(0, 0)
             Else
                 frm.Location = New Point(left, top)
@@ -530,20 +536,20 @@ Public Module modGWToolsSystem
                     If .ShowDialog = Windows.Forms.DialogResult.OK Then
                         SPath = .SelectedPath
                         OpenPath = True
-                        ' The folder is stored under the open-folder key in RegSection, as set by
-                        ' SetParams.
-                        Reg.WriteCU(RegSection, RegFolderOpen, SPath)
+                        ' When SetParams has set a section, the folder is stored under the
+                        ' open-folder key in RegSection.
+                        If RegSection <> "" Then Reg.WriteCU(RegSection, RegFolderOpen, SPath)
                     End If
                 End With
             End Using
         End Function
 
         ''' <summary>
-        ''' Dlgt is typed Object, so all member calls are late-bound and a misspelled member fails
-        ''' only at run time. IIf evaluates both arms, so both dialog types are constructed.
+        ''' Dlgt is typed FileDialog, and only the dialog type that is needed is constructed. It is
+        ''' disposed before returning.
         ''' </summary>
         Private Function OpenSaveDialogIntern(ByRef FileName As String, ShowTheOpenDlg As Boolean, Optional ShowFilename As Boolean = False) As Boolean
-            Dim Dlgt = IIf(ShowTheOpenDlg, New OpenFileDialog, New SaveFileDialog)
+            Dim Dlgt As FileDialog = If(ShowTheOpenDlg, DirectCast(New OpenFileDialog, FileDialog), New SaveFileDialog)
             Dlgt.CheckFileExists = ShowTheOpenDlg
             ' Without a configured section, dialogs start in the application folder. Otherwise
             ' they start in the last folder remembered for open or save; a first call passes ""
@@ -569,6 +575,7 @@ Public Module modGWToolsSystem
                     Reg.WriteCU(RegSection, IIf(ShowTheOpenDlg, RegFolderOpen, RegFolderSave), DirStr)
                 End If
             End If
+            Dlgt.Dispose()
         End Function
 
         ''' <summary>
@@ -766,11 +773,9 @@ Public Module modGWToolsSystem
                     FilterWhereAdmin &= "(" & Crit(i) & ")"
                 End If
             Next
-            ' This overwrites the AND chain built just above, so FilterWhereAdmin depends only on
-            ' Crit(0) and AdminLevelMax has no effect on it. The result is either "" or " WHERE
-            ' (crit0)", with the leading space and keyword included.
-            FilterWhereAdmin = Crit(0)
-            If FilterWhereAdmin <> "" Then FilterWhereAdmin = " WHERE (" & FilterWhereAdmin & ")"
+            ' The AND chain built just above gets the leading space and WHERE keyword when it is
+            ' not empty. With AdminLevelMax 0 the result is either "" or " WHERE (crit0)".
+            If FilterWhereAdmin <> "" Then FilterWhereAdmin = " WHERE " & FilterWhereAdmin
         End Sub
         ''' <summary>
         ''' Only levels 1 to 19 are accepted; anything else is ignored silently. Level 0 is reserved
@@ -1128,8 +1133,8 @@ Public Module modGWToolsSystem
     ''' <remarks></remarks>
     Public Function ExecuteStdMailer(MailAdresse As String, Optional ShowMsg As Boolean = False, Optional Betreff As String = "", Optional MailText As String = "") As Boolean
         Dim MailTo As String = "mailto:" & MailAdresse
-        If Betreff <> "" Then MailTo &= "?subject=" & Betreff
-        If MailText <> "" Then MailTo &= "&body=" & MailText
+        If Betreff <> "" Then MailTo &= "?subject=" & Uri.EscapeDataString(Betreff)
+        If MailText <> "" Then MailTo &= If(Betreff <> "", "&", "?") & "body=" & Uri.EscapeDataString(MailText)
         Try
             Process.Start(MailTo)
         Catch ex As Exception
