@@ -41,7 +41,7 @@ Module modMain
         ' Set permissions
         If Environment.OSVersion.Version.Major > 5 Then
             ' Major version 6 and above means Vista or later, where icacls exists.
-            modGWToolsSystem.Execute("icacls", ZielDir + " /grant Benutzer:(F)", True)
+            modGWToolsSystem.Execute("icacls", ZielDir + " /grant *S-1-5-32-545:(F)", True)
         End If
 
     End Sub
