@@ -3,10 +3,10 @@ Public Module modGWToolsSystem
 #Region "APIs"
 
     Public Declare Sub CopyMemory Lib "kernel32" Alias "RtlMoveMemory" (ByVal pDst As Int64, ByVal pSrc As Int64, ByVal ByteLen As Int64)
-    Private Declare Function SHGetSpecialFolderPath Lib "SHELL32.DLL" Alias "SHGetSpecialFolderPathA" (ByVal hWnd As Long, ByVal lpszPath As String, ByVal nFolder As Integer, ByVal fCreate As Boolean) As Boolean
-    Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpszCommand As String, ByVal lpszReturnString As String, ByVal cchReturnLength As Long, ByVal hwndCallback As Long) As Long
+    Private Declare Function SHGetSpecialFolderPath Lib "SHELL32.DLL" Alias "SHGetSpecialFolderPathA" (ByVal hWnd As IntPtr, ByVal lpszPath As String, ByVal nFolder As Integer, ByVal fCreate As Boolean) As Boolean
+    Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpszCommand As String, ByVal lpszReturnString As String, ByVal cchReturnLength As Integer, ByVal hwndCallback As IntPtr) As Integer
 
-    Private Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Long) As Long
+    Private Declare Function GetShortPathName Lib "kernel32" Alias "GetShortPathNameA" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Integer) As Integer
 
 #End Region
 
@@ -236,7 +236,8 @@ Public Module modGWToolsSystem
         sPath = Space(254)
         Try
             ' With fCreate False a missing folder is not created.
-            lRet = SHGetSpecialFolderPath(0, sPath, eSpecialFolder, False)
+            lRet = SHGetSpecialFolderPath(IntPtr.Zero, sPath, eSpecialFolder, False)
+            If Not lRet Then Return ""
 
             If Trim(sPath) <> Chr(0) Then
                 sPath = Left(sPath, InStr(sPath, Chr(0)) - 1)
@@ -579,7 +580,7 @@ ErrorEnd:
         End If
 
         If MailText <> "" Then
-            url += "&body=" + MailText
+            url += IIf(Betreff <> "", "&", "?") + "body=" + MailText
         End If
         Try
             Process.Start(url)
@@ -1242,7 +1243,8 @@ ErrorEnd:
             ' Prüft, ob der Schlüssel vorhanden ist.
             If HKLM Then RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(FullPath, True) Else RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(FullPath, True)
             If IsNothing(RegKey) Then Return False
-            Return RegKey.GetValue(KeyName) IsNot Nothing
+            ExistKeyPath = RegKey.GetValue(KeyName) IsNot Nothing
+            RegKey.Close()
         End Function 'ExistKey
 
         Public Function ExistKey(ByVal HKLM As Boolean, ByVal Section As String, ByVal KeyName As String) As Boolean
@@ -1272,6 +1274,7 @@ ErrorEnd:
             ' SetValue with a String always stores a string value. Numbers from PosWrite arrive
             ' already converted to text and are parsed back with ToIntNull.
             RegKey.SetValue(KeyName, newvalue)
+            RegKey.Close()
         End Sub
 
         Private Function ReadKey(ByVal HKLM As Boolean, ByVal FullPath As String, ByVal KeyName As String, ByVal DefaultVal As String) As String
@@ -1280,7 +1283,8 @@ ErrorEnd:
             If HKLM Then RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(FullPath, False) Else RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(FullPath, False)
             If IsNothing(RegKey) Then Return DefaultVal
             ' Both a missing key (returned above) and a missing value yield DefaultVal.
-            Return ToStringNull(RegKey.GetValue(KeyName, DefaultVal), "")
+            ReadKey = ToStringNull(RegKey.GetValue(KeyName, DefaultVal), "")
+            RegKey.Close()
         End Function
 
         Private Sub DelKey(ByVal HKLM As Boolean, ByVal FullPath As String, ByVal KeyName As String)
@@ -1293,6 +1297,7 @@ ErrorEnd:
                 RegKey.DeleteValue(KeyName, False)
             Catch ex As Exception
             End Try
+            RegKey.Close()
         End Sub
 
         Public Function SubKeyList(ByVal HKLM As Boolean, ByVal FullPath As String) As String()
@@ -1301,7 +1306,8 @@ ErrorEnd:
             ' A missing key gives Nothing, not an empty array, so callers must test for Nothing
             ' before iterating.
             If IsNothing(RegKey) Then Return Nothing
-            Return RegKey.GetSubKeyNames
+            SubKeyList = RegKey.GetSubKeyNames
+            RegKey.Close()
         End Function
 
         ' -----------------------------------------------------------------------------------------
@@ -1349,9 +1355,10 @@ ErrorEnd:
                 X = ToIntNull(ReadCU(Section, s + "X", "0"), 0)      '11.01.2013
                 Y = ToIntNull(ReadCU(Section, s + "Y", "0"), 0)      '11.01.2013
                 ' A window whose stored corner lies less than 100 pixels before the right or
-                ' bottom edge of that union moves to 0,0. Example: two 1920x1080 monitors side by
-                ' side give 3840x1080, so X>3740 or Y>980 resets the position.
-                If X > xyBS.Width - 100 Or Y > xyBS.Height - 100 Then
+                ' bottom edge of that union, or left of or above it, moves to 0,0. Example: two
+                ' 1920x1080 monitors side by side give 3840x1080, so X>3740 or Y>980 resets the
+                ' position.
+                If X > xyBS.Right - 100 Or Y > xyBS.Bottom - 100 Or X < xyBS.Left Or Y < xyBS.Top Then
                     bb = New Drawing.Point(0, 0)             '11.01.2013
                 Else                                                                                                '13.03.2013 IXMEDEX/01
                     bb = New Drawing.Point(X, Y)              '11.01.2013
@@ -1788,13 +1795,13 @@ ErrorEnd:
         End Function
 
         ''' <summary>
-        ''' IIf evaluates both branches, so an OpenFileDialog and a SaveFileDialog are both
-        ''' constructed. The chosen one is used late-bound through Object. Only the save dialog has
-        ''' OverwritePrompt; only the open dialog requires an existing file.
+        ''' Only the dialog type that is needed is constructed, used late-bound through Object and
+        ''' disposed at the end. Only the save dialog has OverwritePrompt; only the open dialog
+        ''' requires an existing file.
         ''' </summary>
         Private Function DoDialog(ByRef FileName As String, ByVal Show_OpenDlg As Boolean, Optional ByVal ShowFilename As Boolean = False, Optional ByVal OverwritePrompt_ As Boolean = True) As Boolean
             ' Show_OpenDlg is true if Open is to be shown, false if Save should be shown
-            Dim Dlg As Object = IIf(Show_OpenDlg, New OpenFileDialog, New SaveFileDialog)
+            Dim Dlg As Object = If(Show_OpenDlg, CType(New OpenFileDialog, FileDialog), New SaveFileDialog)
             Dlg.CheckFileExists = Show_OpenDlg         '11.02.2013 IXMEDEX/09
 
             If Not Show_OpenDlg Then
@@ -1837,6 +1844,7 @@ ErrorEnd:
                     Reg.WriteCU(RegSection, IIf(Show_OpenDlg, RegFolderOpen, RegFolderSave), Pfad)
                 End If
             End If
+            Dlg.Dispose()
         End Function
 
         ''' <summary>
@@ -2017,11 +2025,10 @@ ErrorEnd:
                     FilterWhereAdmin += "(" + Crit(i) + ")"
                 End If
             Next
-            FilterWhereAdmin = Crit(0)
-            ' Only Crit(0) ends up in the admin filter. It is wrapped as " WHERE (crit)", so SQL()
-            ' always takes the branch that appends it unchanged. Example: Crit(0)="aktiv=1" gives
-            ' " WHERE (aktiv=1)".
-            If FilterWhereAdmin <> "" Then FilterWhereAdmin = " WHERE (" + FilterWhereAdmin + ")"
+            ' The levels 0 to AdminLevelMax end up in the admin filter, wrapped as " WHERE
+            ' (crit) AND ...", so SQL() always takes the branch that appends it unchanged.
+            ' Example: Crit(0)="aktiv=1" gives " WHERE (aktiv=1)".
+            If FilterWhereAdmin <> "" Then FilterWhereAdmin = " WHERE " + FilterWhereAdmin
 
         End Sub
 
