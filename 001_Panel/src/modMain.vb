@@ -459,7 +459,7 @@ Module modMain
 
             ' Starts at 1 because element 0 of GetCommandLineArgs is the program path.
             For i = 1 To CmdLine.GetUpperBound(0)
-                Schalter = CmdLine(i).Substring(0, 2).ToLower
+                Schalter = Left(CmdLine(i), 2).ToLower
 
                 If Schalter = "/x" Then
                     ViewParams.x = ToIntNull(CmdLine(i).Substring(2), 0)
@@ -605,7 +605,7 @@ Module modMain
     ''' The same table as ColorNdxByRegL, with Black standing for Off and System.Drawing colors in
     ''' place of the RegL color enumeration.
     ''' </summary>
-    Public Sub ColorByRegLedColOnOff(ByVal ColorCode As Integer, ByRef ColorOn As System.Drawing.Color, ByVal ColorOff As System.Drawing.Color)
+    Public Sub ColorByRegLedColOnOff(ByVal ColorCode As Integer, ByRef ColorOn As System.Drawing.Color, ByRef ColorOff As System.Drawing.Color)
         ColorOff = System.Drawing.Color.Black
 
         Select Case ColorCode
@@ -860,6 +860,7 @@ Module modMain
         Private Sub BitmapCls(ByRef bmp As System.Drawing.Bitmap)
             Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp)
             g.Clear(BackCol)
+            g.Dispose()
         End Sub
 
         ''' <summary>
@@ -2213,7 +2214,7 @@ L0:
                     DevIndex += 1
                     ReDim Preserve COM3Devs(DevIndex)
                     COM3Devs(DevIndex) = New TCOM3Device
-                    COM3Devs(DevIndex) = COM3SetDevData(CInt(fu), SubTypes(Channel), Channel)
+                    COM3Devs(DevIndex) = COM3SetDevData(CInt(Val(fu)), SubTypes(Channel), Channel)
                 End If
             Next
 
