@@ -191,7 +191,7 @@ Module modGWToolsDiv
     Public Function DateMonatsTage(ByVal monat As Integer, ByVal jahr As Integer) As Integer
         'Febr
         ' Schaltjahr:
-        '(((Jahr Mod 4) = 0 UND NICHT((Jahr Mod 100) = 0)) ODER ((Jahr Mod 1000) = 0))
+        '(((Jahr Mod 4) = 0 UND NICHT((Jahr Mod 100) = 0)) ODER ((Jahr Mod 400) = 0))
         Select Case monat
             Case 1, 3, 5, 7, 8, 10, 12
                 Return 31
@@ -200,7 +200,7 @@ Module modGWToolsDiv
             Case 2
                 If jahr Mod 4 = 0 Then
                     If jahr Mod 100 = 0 Then
-                        If jahr Mod 1000 = 0 Then
+                        If jahr Mod 400 = 0 Then
                             Return 29
                         End If
                         Return 28
@@ -1287,7 +1287,7 @@ Module modGWToolsDiv
                             Return False
                         End If
 
-                        Speicher.Add(FormatKey(lgs, TGWString.Copy2Delim(c, "=")), TGWString.CopyFromDelim(c, "="))
+                        If Not Speicher.ContainsKey(FormatKey(lgs, TGWString.Copy2Delim(c, "="))) Then Speicher.Add(FormatKey(lgs, TGWString.Copy2Delim(c, "=")), TGWString.CopyFromDelim(c, "="))
                     End If
                 End If
             Loop
@@ -1398,7 +1398,7 @@ Module modGWToolsDiv
             Dim r As String = ""
             Dim d As Generic.KeyValuePair(Of String, String)
             For Each d In Speicher
-                If d.Key.StartsWith(GroupName) Then
+                If d.Key.StartsWith(GroupName & DictDelim) Then
                     r = r & d.Key.Substring(GroupName.Length + DictDelim.Length) & "=" & d.Value & vbCrLf
                 End If
             Next
@@ -1412,7 +1412,7 @@ Module modGWToolsDiv
             Coll.Clear()
             Dim d As Generic.KeyValuePair(Of String, String)
             For Each d In Speicher
-                If d.Key.StartsWith(GroupName) Then
+                If d.Key.StartsWith(GroupName & DictDelim) Then
                     Coll.Add(d.Key.Substring(GroupName.Length + DictDelim.Length) & "=" & d.Value & vbCrLf)
                 End If
             Next
@@ -1455,7 +1455,7 @@ Module modGWToolsDiv
 
         ''' <summary>
         ''' Returns the text after "=" from the first trimmed line that HasStr matches against
-        ''' KeyName, or "" when no line matches.
+        ''' KeyName, or Init when no line matches.
         ''' </summary>
         Public Shared Function GetValueFromSection(ByVal Block As String, ByVal KeyName As String, Optional ByVal Init As String = "")
             For Each s As String In Split(Block, vbCrLf)
@@ -1464,7 +1464,7 @@ Module modGWToolsDiv
                     Return TGWString.CopyFromDelim(s, "=")
                 End If
             Next
-            Return ""
+            Return Init
         End Function
 
         ''' <summary>
