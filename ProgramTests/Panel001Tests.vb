@@ -10,6 +10,9 @@ Public Class Panel001Tests
     ' back the LED row without its quotes; a shorter dump changes nothing.
     Public Shared Sub TestTextDumpDrawsRowsAndGivesLEDs()
         Dim Exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "001_Panel", "src", "bin", "Debug", "net48", "Panel.exe")
+        ' 002_Panel's Panel, which the other tests reference, is loaded first; else they would run
+        ' against this copy of the same name.
+        Check(GetType(Panel.FontsDef).Assembly.Location <> Path.GetFullPath(Exe), "002_Panel's Panel loaded")
         Dim Programm As Assembly = Assembly.LoadFile(Path.GetFullPath(Exe))
         Programm.GetType("Panel.FontsDef").GetMethod("DefineFonts").Invoke(Nothing, Nothing)
         Dim Anzeige As Object = Activator.CreateInstance(Programm.GetType("Panel.modMain+TPanelDisplay"))
