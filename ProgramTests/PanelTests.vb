@@ -56,7 +56,7 @@ Public Class PanelTests
 
     ' The I/O view (PanelShow 15): the scan of a REG-D makes its relay, input, LED and analog views;
     ' the polling brings the channels' names, units, values and LED colours, and a relay switched
-    ' through the server shows in the relay view.
+    ' through the server shows in the relay view. An EOR-D's form scans and names its channels too.
     Public Shared Sub TestIOViewShowsTheChannelsAndASwitchedRelay()
         modMain.Init()
         FontsDef.DefineFonts()
@@ -84,7 +84,18 @@ Public Class PanelTests
                              End Sub
         Uhr.Start()
         Form.DoDialog(Station, New TViewParams With {.PanelView = EPanelViews.WithIO})
+        Dim EOR As New frmEOR
+        Dim Relais As String = ""
+        Dim Ende As New Windows.Forms.Timer With {.Interval = 5000}
+        AddHandler Ende.Tick, Sub()
+                                  Ende.Stop()
+                                  Relais = EOR.COM3ViewManager.COM3Views(0).Frame.Controls("txtLED2").Text
+                                  EOR.Hide()
+                              End Sub
+        Ende.Start()
+        EOR.DoDialog(New Panel.TDevice("B:", "EOR-D", "2.31"), New TViewParams With {.PanelView = EPanelViews.WithIO})
         modGWToolsSystem.Reg.DelKeyCU("Misc", "PanelShow")
+        Check(EOR.COM3ViewManager.COM3ViewCount = 4 AndAlso Relais = "Alarm U<", "the EOR-D's views and names: " & Relais)
         Dim Views() As modViewMan.TViewBase = Form.COM3ViewManager.COM3Views
         Check(Views.Length = 4 AndAlso Views(0).ItemCount = 8 AndAlso Views(1).ItemCount = 8 AndAlso Views(2).ItemCount = 18 AndAlso Views(3).ItemCount = 6, "four views with the device's channels")
         Check(Texte = "Alarm U<|Auto|(9) Auto|Voltage|kV|110.00", "names, unit and value: " & Texte)
@@ -92,4 +103,12 @@ Public Class PanelTests
         Check(Not Vorher AndAlso LEDs.GetValue(Views(0))(2).StateOn, "switched relay")
     End Sub
 
+
+    ' The start's switches: a one-character argument is passed over, and the switches after it
+    ' still choose the device and the view.
+    Public Shared Sub TestStartSwitchesPassOverAOneCharacterArgument()
+        Dim Args() As Object = {New String() {"Panel.exe", "/", "/kA8:", "/vio"}, New Panel.TDevice, New TViewParams}
+        Dim Gefunden As Boolean = GetType(modMain).GetMethod("ParseCmdLine", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Args)
+        Check(Gefunden AndAlso CType(Args(1), Panel.TDevice).KennName = "A8:" AndAlso CType(Args(2), TViewParams).PanelView = EPanelViews.WithIO, "device and view")
+    End Sub
 End Class

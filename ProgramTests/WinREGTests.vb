@@ -64,4 +64,17 @@ Public Class WinREGTests
         Check(Reg.ReadPathCU("software\WinREGTests\Misc", "Test", "") = Value, "read back")
     End Sub
 
+
+    ' A stored form position is restored; one left of every screen moves the form to 0,0.
+    Public Shared Sub TestStoredPositionOffTheScreensMovesTheFormHome()
+        Dim Reg As New modGWToolsSystem.TGWRegistry("WinREGTests")
+        Dim Form As New Windows.Forms.Form With {.Name = "TestForm"}
+        Reg.WriteCU("Persistence", "TestFormX", "100")
+        Reg.WriteCU("Persistence", "TestFormY", "50")
+        Reg.PosRead(Form)
+        Check(Form.Location = New Drawing.Point(100, 50), "restored")
+        Reg.WriteCU("Persistence", "TestFormX", "-3000")
+        Reg.PosRead(Form)
+        Check(Form.Location = Drawing.Point.Empty, "moved home")
+    End Sub
 End Class
