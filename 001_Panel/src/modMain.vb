@@ -3048,7 +3048,7 @@ L0:
                 ' The view starts 10 pixels left of the current form width and the form then
                 ' widens by the view's width, so views line up left to right in creation order.
                 Dim LEDFarben()() As System.Drawing.Color = Nothing
-                TViewLED.xxxArschVorNew2(LEDFarben, LEDCount, RegLColList, Kanaele)
+                TViewLED.SetLEDColorArrayByChannel(LEDFarben, LEDCount, RegLColList, Kanaele)
                 COM3Views(Index) = New TViewLED(ZielForm, Nothing, LEDCount, Kanaele, modMain.EAntwortCodierung.DelimSemikolon, LEDFarben, Titel,
                                        .Kuerzel, ZielForm.Width - 10, DESCR_WID_STD, 0, frmPanelBase.TVIEW_MODI.View16er, True, 32, Nothing)
 
@@ -3734,7 +3734,7 @@ L0:
         ''' Builds one color per LED from the RegL code of its mapped channel: with Kanaele(1) = 4
         ''' and code 2 at index 3, LED 0 is green.
         ''' </summary>
-        Public Shared Sub xxxArschVorNew2(ByRef ColorArray()() As System.Drawing.Color, ByVal LEDCount As Integer,
+        Public Shared Sub SetLEDColorArrayByChannel(ByRef ColorArray()() As System.Drawing.Color, ByVal LEDCount As Integer,
                  ByVal LEDColorsRegL() As Integer, ByVal Kanaele() As Integer)
             Dim i As Integer
 

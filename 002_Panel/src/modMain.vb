@@ -2487,7 +2487,7 @@ L0: 	Return RetValue
 			ReDim Preserve COM3Views(k)
 			With Kat
 				Dim LEDFarben()() As System.Drawing.Color = Nothing
-				TViewLED.xxxArschVorNew2(LEDFarben, LEDCount, RegLColList, Kanaele)
+				TViewLED.SetLEDColorArrayByChannel(LEDFarben, LEDCount, RegLColList, Kanaele)
 				COM3Views(k) = New TViewLED(ZielForm, Nothing, LEDCount, Kanaele, EAntwortCodierung.DelimSemikolon, LEDFarben, Titel, .Kuerzel, ZielForm.Width, DESCR_WID_STD, 0, frmPanelBase.TVIEW_MODI.View16er, True, 32, Nothing)
 				' Views are placed left to right in creation order. Each starts at the current
 				' form width, which then grows by the view width plus RAHMENABSTAND; e.g. form 300
@@ -2924,7 +2924,7 @@ L0: 	Return RetValue
 				ColorArray(i) = LEDColors
 			Next
 		End Sub
-		Public Shared Sub xxxArschVorNew2(ByRef ColorArray()() As System.Drawing.Color, ByVal LEDCount As Integer, ByVal LEDColorsRegL() As Integer, ByVal Kanaele() As Integer)
+		Public Shared Sub SetLEDColorArrayByChannel(ByRef ColorArray()() As System.Drawing.Color, ByVal LEDCount As Integer, ByVal LEDColorsRegL() As Integer, ByVal Kanaele() As Integer)
 			ReDim ColorArray(LEDCount - 1)
 			For i As Integer = 0 To LEDCount - 1
 				' Kanaele is counted from 1 and the code list from 0, so LED 0 with Kanaele(1) = 5
