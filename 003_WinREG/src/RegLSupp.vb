@@ -313,10 +313,10 @@ Friend Module RegLSupp
         End Function
 
         Public Shared Function ELANTypeCode(ByVal TypeString As String) As ETypeCodes
-            Dim foo As String = TypeString.ToLower
-            Dim bar As String
+            Dim Modell As String
+            Dim Kuerzel As String
             ELANTypeCode = ETypeCodes.Unknown
-            bar = Left(TypeString, 6).ToLower
+            Kuerzel = Left(TypeString, 6).ToLower
             ' The six-character names must be checked before the five-character fallback below;
             ' otherwise "reg-da" would land on Regler and "pqi-da" on PQI_D.
             Select Case Left(TypeString, 6).ToLower
@@ -339,8 +339,8 @@ Friend Module RegLSupp
                 Case "pan-da"
                     Return ETypeCodes.Pan_DA
             End Select
-            bar = LCase(Left(bar, 5))
-            Select Case bar
+            Kuerzel = LCase(Left(Kuerzel, 5))
+            Select Case Kuerzel
                 Case "reg-d", "reg=d"
                     Return ETypeCodes.Regler
                 Case "pan-d", "pan=d"
@@ -354,10 +354,10 @@ Friend Module RegLSupp
                 Case "mmu-d"
                     Return ETypeCodes.MMU_D
                 Case Else
-                    If Left(bar, 3) = "ecs" Then
+                    If Left(Kuerzel, 3) = "ecs" Then
                         ' Characters 5..9, e.g. "ECS-U1601" gives "u1601".
-                        foo = LCase(Mid(TypeString, 5, 5))
-                        Select Case foo
+                        Modell = LCase(Mid(TypeString, 5, 5))
+                        Select Case Modell
                             Case "u1601", "u1602", "u1603"
                                 Return ETypeCodes.U1601
                             Case "u1600", "u1615", "u1610"
