@@ -118,15 +118,15 @@ Public Module GWString
 
 
         '11.06.16 new
-        Public Shared Function ReplaceNumList(BasisText As String, depp As String(), Optional CtrlChar As String = "%", Optional StartZero As Boolean = False) As String
-            ' %1, %2 and so on (from %0 with StartZero) are filled from depp in order. A
+        Public Shared Function ReplaceNumList(BasisText As String, Werte As String(), Optional CtrlChar As String = "%", Optional StartZero As Boolean = False) As String
+            ' %1, %2 and so on (from %0 with StartZero) are filled from Werte in order. A
             ' placeholder with no element stays as it is; an element whose placeholder is
             ' missing is ignored. Example: "%1 of %2" with {"3", "5"} gives "3 of 5".
             Dim es As String
             Dim str As Integer = 1
             If StartZero Then str = 0
             Dim n As Integer = str
-            For Each es In depp
+            For Each es In Werte
                 ' The placeholders are replaced one after another, so a value that itself
                 ' contains a later placeholder, such as "%2", is replaced in the next step.
                 ' Each call replaces only the first occurrence, case-sensitive.
@@ -212,11 +212,11 @@ Public Module GWString
 
         End Sub
 
-        Public Shared Sub ResTxtDivers2LoS(ByRef depp As System.Collections.Generic.List(Of String))
+        Public Shared Sub ResTxtDivers2LoS(ByRef Spalte1 As System.Collections.Generic.List(Of String))
             Dim tost As New System.Collections.Generic.List(Of String)
-            ' Only the first column of the "Divers" resource reaches depp; the second is
+            ' Only the first column of the "Divers" resource reaches Spalte1; the second is
             ' discarded.
-            ResTxt2LoS2____ALT(depp, tost, "Divers")
+            ResTxt2LoS2____ALT(Spalte1, tost, "Divers")
         End Sub
 
         Public Shared Sub LoSFromListDelim(BlockDelim As String, ByRef LoS As System.Collections.Generic.List(Of String), Optional Delim As String = ";")
@@ -1052,10 +1052,10 @@ Public Module GWString
                 Next
             End Sub
 
-            Public Shared Function GWJoin(depp() As Object, Optional Delim As String = ";") As String
+            Public Shared Function GWJoin(Werte() As Object, Optional Delim As String = ";") As String
                 Dim es As Object
                 GWJoin = ""
-                For Each es In depp
+                For Each es In Werte
                     ' Each element is followed by Delim, including the last: {"a", "b"} gives
                     ' "a;b;". Nothing and DBNull become "".
                     GWJoin = GWJoin & ToStringNull(es) & Delim

@@ -493,16 +493,16 @@ Public Module modGWToolsDiv
     ''' <summary>
     ''' Nothing equals only Nothing; two values compare normally.
     ''' </summary>
-    Public Function Bool3State_Equal(ByVal depp As Boolean?, ByVal CheckState As Boolean?) As Boolean
-        If Not depp.HasValue Then Return Not CheckState.HasValue
+    Public Function Bool3State_Equal(ByVal Wert As Boolean?, ByVal CheckState As Boolean?) As Boolean
+        If Not Wert.HasValue Then Return Not CheckState.HasValue
         If Not CheckState.HasValue Then Return False
-        Return CBool(depp = CheckState)
+        Return CBool(Wert = CheckState)
     End Function
 
-    Public Function Bool3State_Unequal(ByVal depp As Boolean?, ByVal CheckState As Boolean?) As Boolean
-        If Not CheckState.HasValue Then Return CBool(depp Or Not depp)
-        If CheckState.Value Then Return CBool(depp)
-        Return CBool(Not depp)
+    Public Function Bool3State_Unequal(ByVal Wert As Boolean?, ByVal CheckState As Boolean?) As Boolean
+        If Not CheckState.HasValue Then Return CBool(Wert Or Not Wert)
+        If CheckState.Value Then Return CBool(Wert)
+        Return CBool(Not Wert)
     End Function
 
     Public Sub FileEmpty(ByVal fn As String)
@@ -841,10 +841,10 @@ Public Module modGWToolsDiv
         Return defaultVal
     End Function
 
-    Public Sub ArrayTrim(ByRef depp() As String)
+    Public Sub ArrayTrim(ByRef Liste() As String)
         Dim i As Int32
-        For i = 0 To depp.Length - 1
-            depp(i) = depp(i).Trim
+        For i = 0 To Liste.Length - 1
+            Liste(i) = Liste(i).Trim
         Next
     End Sub
 
@@ -1637,13 +1637,13 @@ Public Module modGWToolsDiv
         End Function
     End Class
     Public Class TLoS
-        Public Shared Sub Iterate(ByRef depp As List(Of String), ByVal ZahlVon As Int64, ByVal ZahlBis As Int64)
-            depp.Clear()
+        Public Shared Sub Iterate(ByRef Liste As List(Of String), ByVal ZahlVon As Int64, ByVal ZahlBis As Int64)
+            Liste.Clear()
             Dim i As Int64
             ' Each number is stored as text, e.g. 3 to 5 gives "3", "4", "5"; ZahlVon above
             ' ZahlBis leaves the list empty.
             For i = ZahlVon To ZahlBis
-                depp.Add(i)
+                Liste.Add(i)
             Next
         End Sub
         Public Shared Sub x()

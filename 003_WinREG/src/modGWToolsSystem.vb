@@ -416,11 +416,11 @@ ErrorEnd:
     ''' Besides Nothing, DBNull counts as null; with CheckEmptyString a value whose text is "" does
     ''' too.
     ''' </summary>
-    Public Function IsNull(ByVal depp As Object, Optional ByVal CheckEmptyString As Boolean = False) As Boolean
-        If depp Is Nothing Then Return True
-        If IsDBNull(depp) Then Return True
+    Public Function IsNull(ByVal Wert As Object, Optional ByVal CheckEmptyString As Boolean = False) As Boolean
+        If Wert Is Nothing Then Return True
+        If IsDBNull(Wert) Then Return True
         If CheckEmptyString Then
-            If ToStringNull(depp, "") = "" Then Return True
+            If ToStringNull(Wert, "") = "" Then Return True
         End If
         Return False
     End Function
@@ -2236,7 +2236,7 @@ ErrorEnd:
     Public Class TGWDateTime
         Private newPropertyValue As String
 
-        Public Sub New(ByVal depp As DateTime)
+        Public Sub New(ByVal Zeitpunkt As DateTime)
 
 
         End Sub

@@ -210,10 +210,10 @@ EX:
         ''' <summary>
         ''' Only the first column of the "Divers" resource is returned; the values are discarded.
         ''' </summary>
-        Public Shared Sub ResTxtDivers2LoS(ByRef depp As List(Of String))
+        Public Shared Sub ResTxtDivers2LoS(ByRef Spalte1 As List(Of String))
             ' lädt die Diverses
-            Dim deppp As New List(Of String)
-            ResTxt2LoS2____ALT(depp, deppp, "Divers")
+            Dim Spalte2 As New List(Of String)
+            ResTxt2LoS2____ALT(Spalte1, Spalte2, "Divers")
         End Sub
 
 #End Region

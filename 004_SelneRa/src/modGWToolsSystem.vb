@@ -947,7 +947,7 @@ Public Module modGWToolsSystem
             End Set
         End Property
 
-        Sub New(depp As Date)
+        Sub New(Zeitpunkt As Date)
 
         End Sub
     End Class
