@@ -77,4 +77,12 @@ Public Class WinREGTests
         Reg.PosRead(Form)
         Check(Form.Location = Drawing.Point.Empty, "moved home")
     End Sub
+
+    ' A constant stored as text reads back as that text, and a number passes the Int check.
+    Public Shared Sub TestStoredConstantTextAndNumberCheck()
+        modGWToolsSystem.Reg = New modGWToolsSystem.TGWRegistry("WinREGTests")
+        modGWToolsSystem.Reg.WriteCU("Misc", "TestConst", "COM3")
+        Check(New modGWToolsSystem2.TGWConst("Misc", "TestConst", Nothing, Nothing, "").ValueStr() = "COM3", "text")
+        Check(modGWToolsSystem.GWTypeCheck(modGWToolsSystem.ETypeCat.Int, 12), "number")
+    End Sub
 End Class

@@ -1332,7 +1332,7 @@ Public Module modGWToolsSystem
             Return ToIntNull(Value, 0)
         End Function
 
-        Public Function ValueStr() As Integer
+        Public Function ValueStr() As String
             Return GWString.ToStringNull(Value, "")
         End Function
 

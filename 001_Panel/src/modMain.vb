@@ -2196,7 +2196,7 @@ L0:
                 ' subtracts it again, so subtype 16 at the DIP slot arrives as 116. An empty
                 ' answer reads as 0 and marks slot 0.
                 If Val(Antwort) > -1 Then
-                    SubTypes(CInt(Val(Antwort))) += 100
+                    SubTypes(CInt(Val(Antwort)) Mod 16) += 100
                     ExDIP = True
                 End If
             End If

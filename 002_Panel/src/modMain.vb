@@ -1816,10 +1816,11 @@ L0: 	Return RetValue
 			End If
 
 			' Adding 100 marks the DIP card. This must come after the subtype and Rel2 steps
-			' because it adds to the value they set; COM3SetDevData removes the 100 again.
+			' because it adds to the value they set; COM3SetDevData removes the 100 again. An
+			' answer of 16..31 (the card's inputs) marks the card at that address less 16.
 			If ELAN_HRSrv.WinREGSrv.ELANDialog(Device.Kenn & "DevBiMd#", x, ELAN_HRSrv.ESrvDlgOptions.OK_NoMsg, "", -29) Then
 				If Val(x) > -1 Then
-					SubTypen(Val(x)) = SubTypen(Val(x)) + 100
+					SubTypen(Val(x) Mod 16) = SubTypen(Val(x) Mod 16) + 100
 					ExDIP = True
 				End If
 			End If

@@ -512,7 +512,7 @@ ErrorEnd:
                 Dim l As Long = ToLongNull(Value, Long.MinValue)
                 If l = Long.MinValue Then Return False
                 ' A value that converts but contains "," or "." fails, e.g. "1,000" or "1.0".
-                If Value.Contains(",") Or Value.Contains(".") Then Return False
+                If CStr(Value).Contains(",") Or CStr(Value).Contains(".") Then Return False
             Case ETypeCat.Real
                 Dim d As Double = ToDblNull(Value, Double.NaN, False)
                 If Double.IsNaN(d) Then Return False
@@ -1116,7 +1116,7 @@ ErrorEnd:
         ' the result is False.
         lRet = GetShortPathName(sFile, sShortPath, sShortPath.Length)
         If lRet <> 0 Then
-            TGWString.ReplaceFirst(sFile, Chr(0), "", True, False)
+            sFile = Left(sShortPath, InStr(sShortPath, Chr(0)) - 1)
             ' MCI returns 0 on success. An alias that is still open from an earlier call makes
             ' this open fail, so each concurrent sound needs its own alias.
             lRet = mciSendString("open " + sFile + " type MPEGVideo alias " + sAlias, CStr(0), 0, 0)
@@ -1241,7 +1241,7 @@ ErrorEnd:
 
         Public Function ExistKeyPath(ByVal HKLM As Boolean, ByVal FullPath As String, ByVal KeyName As String) As Boolean
             ' Prüft, ob der Schlüssel vorhanden ist.
-            If HKLM Then RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(FullPath, True) Else RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(FullPath, True)
+            If HKLM Then RegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(FullPath, False) Else RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(FullPath, False)
             If IsNothing(RegKey) Then Return False
             ExistKeyPath = RegKey.GetValue(KeyName) IsNot Nothing
             RegKey.Close()

@@ -280,7 +280,7 @@ Public Module modGWToolsSystem2
         Public Function ValueInt() As Integer
             Return ToIntNull(Value, 0)
         End Function
-        Public Function ValueStr() As Integer
+        Public Function ValueStr() As String
             Return GWString.ToStringNull(Value, "")
         End Function
     End Class

@@ -867,7 +867,7 @@ Public Module modGWToolsSystem
         Function ValueInt() As Integer
             Return ToIntNull(Value, 0)
         End Function
-        Function ValueStr() As Integer
+        Function ValueStr() As String
             Return GWString.ToStringNull(Value, "")
         End Function
     End Class
@@ -1014,8 +1014,8 @@ Public Module modGWToolsSystem
             Return TypeCat = ETypeCat.Int Or TypeCat = ETypeCat.Real
         End Function
         ''' <summary>
-        ''' For Int, Wert must be a string, because Contains is late-bound. Any value ToLongNull
-        ''' maps to Long.MinValue is rejected, as is text containing a comma or a dot. For Datum, a
+        ''' For Int, any value ToLongNull maps to Long.MinValue is rejected, as is one whose text
+        ''' contains a comma or a dot. For Datum, a
         ''' result of 1/1/1900 counts as invalid, including that date itself. Text, Obj and Unknown
         ''' always pass.
         ''' </summary>
@@ -1023,7 +1023,7 @@ Public Module modGWToolsSystem
             Select Case TypeCat
                 Case ETypeCat.Int
                     If ToLongNull(Wert, Long.MinValue) = Long.MinValue Then Return False
-                    If Wert.Contains(",") Or Wert.Contains(".") Then Return False
+                    If CStr(Wert).Contains(",") Or CStr(Wert).Contains(".") Then Return False
                 Case ETypeCat.Real
                     If Double.IsNaN(ToDblNull(Wert, Double.NaN, False)) Then Return False
                 Case ETypeCat.Datum
@@ -1047,7 +1047,7 @@ Public Module modGWToolsSystem
         Select Case TypeCat
             Case ETypeCat.Int
                 If ToLongNull(Value, Long.MinValue) = Long.MinValue Then Return False
-                If Value.Contains(",") Or Value.Contains(".") Then Return False
+                If CStr(Value).Contains(",") Or CStr(Value).Contains(".") Then Return False
             Case ETypeCat.Real
                 If Double.IsNaN(ToDblNull(Value, Double.NaN, False)) Then Return False
             Case ETypeCat.Datum

@@ -57,9 +57,9 @@ Module modMain
 
         If objFile.FolderExists(ZielDir) Then
             ' Piping Y answers cacls' confirmation prompt. Window style 2 runs it minimized and
-            ' True waits, so the exit code can be checked. Without /e, /g replaces the existing
-            ' ACL; /t recurses and /c continues past errors.
-            If objShell.Run("%COMSPEC% /c Echo Y| cacls " & ZielDir & " /t /c /g everyone:F ", 2, True) <> 0 Then
+            ' True waits, so the exit code can be checked. /e adds the users' grant to the
+            ' existing ACL, as DoIt's icacls /grant does; /t recurses and /c continues past errors.
+            If objShell.Run("%COMSPEC% /c Echo Y| cacls " & ZielDir & " /e /t /c /g Users:F ", 2, True) <> 0 Then
                 If ShowMsg Then DoMsgWarn("Error assigning permissions for user X  to home folder " & ZielDir, "", True)
             End If
         Else
